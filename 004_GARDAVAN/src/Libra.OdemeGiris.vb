@@ -1,0 +1,4 @@
+Partial Public Class frmOdemeGiris
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,548 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmKulOnayTanim
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents btnKaydet As System.Windows.Forms.Button
+    Friend WithEvents btnCikis As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents chkSecKaldirOM As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents chOnayAd As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chOnayAlanRef As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chOnayIslemRef As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chIsaret As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chOnayLimit As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chOnaySeviyeRef As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chOnaySeviyeAd As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cbOnaySeviye As System.Windows.Forms.ComboBox
+    Friend WithEvents btnCikar As System.Windows.Forms.Button
+    Friend WithEvents btnEkle As System.Windows.Forms.Button
+    Friend WithEvents tvKulOnayMatrix As System.Windows.Forms.TreeView
+    Friend WithEvents lvKulOnayYetki As System.Windows.Forms.ListView
+    Friend WithEvents chkSecKaldirOY As System.Windows.Forms.CheckBox
+    Friend WithEvents BlendPanel1 As VbPowerPack.BlendPanel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtOnayLimitx As System.Windows.Forms.TextBox
+    Friend WithEvents txtOnayLimit As Shorty.Windows.Forms.NumericTextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents rbOdeme As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSatici As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cbKulRef As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents cbFirma As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmKulOnayTanim))
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.btnKaydet = New System.Windows.Forms.Button
+        Me.btnCikis = New System.Windows.Forms.Button
+        Me.Panel3 = New System.Windows.Forms.Panel
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.rbOdeme = New System.Windows.Forms.RadioButton
+        Me.rbSatici = New System.Windows.Forms.RadioButton
+        Me.chkSecKaldirOM = New System.Windows.Forms.CheckBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.tvKulOnayMatrix = New System.Windows.Forms.TreeView
+        Me.Panel4 = New System.Windows.Forms.Panel
+        Me.chkSecKaldirOY = New System.Windows.Forms.CheckBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.lvKulOnayYetki = New System.Windows.Forms.ListView
+        Me.chOnayAd = New System.Windows.Forms.ColumnHeader
+        Me.chOnayAlanRef = New System.Windows.Forms.ColumnHeader
+        Me.chOnayIslemRef = New System.Windows.Forms.ColumnHeader
+        Me.chIsaret = New System.Windows.Forms.ColumnHeader
+        Me.chOnayLimit = New System.Windows.Forms.ColumnHeader
+        Me.chOnaySeviyeRef = New System.Windows.Forms.ColumnHeader
+        Me.chOnaySeviyeAd = New System.Windows.Forms.ColumnHeader
+        Me.Panel5 = New System.Windows.Forms.Panel
+        Me.txtOnayLimit = New Shorty.Windows.Forms.NumericTextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.cbOnaySeviye = New System.Windows.Forms.ComboBox
+        Me.txtOnayLimitx = New System.Windows.Forms.TextBox
+        Me.btnCikar = New System.Windows.Forms.Button
+        Me.btnEkle = New System.Windows.Forms.Button
+        Me.BlendPanel1 = New VbPowerPack.BlendPanel
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.Panel6 = New System.Windows.Forms.Panel
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.cbKulRef = New System.Windows.Forms.ComboBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.cbFirma = New System.Windows.Forms.ComboBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Panel2.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.Panel4.SuspendLayout()
+        Me.Panel5.SuspendLayout()
+        Me.BlendPanel1.SuspendLayout()
+        Me.Panel6.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel2
+        '
+        Me.Panel2.BackColor = System.Drawing.Color.MistyRose
+        Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel2.Controls.Add(Me.btnKaydet)
+        Me.Panel2.Controls.Add(Me.btnCikis)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel2.Location = New System.Drawing.Point(0, 537)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(784, 52)
+        Me.Panel2.TabIndex = 51
+        '
+        'btnKaydet
+        '
+        Me.btnKaydet.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.btnKaydet.BackColor = System.Drawing.Color.Gainsboro
+        Me.btnKaydet.Enabled = False
+        Me.btnKaydet.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnKaydet.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.btnKaydet.ForeColor = System.Drawing.Color.Black
+        Me.btnKaydet.Location = New System.Drawing.Point(588, 13)
+        Me.btnKaydet.Name = "btnKaydet"
+        Me.btnKaydet.Size = New System.Drawing.Size(75, 25)
+        Me.btnKaydet.TabIndex = 1
+        Me.btnKaydet.TabStop = False
+        Me.btnKaydet.Text = "&Kaydet"
+        '
+        'btnCikis
+        '
+        Me.btnCikis.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.btnCikis.BackColor = System.Drawing.Color.Gainsboro
+        Me.btnCikis.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCikis.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnCikis.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.btnCikis.ForeColor = System.Drawing.Color.Black
+        Me.btnCikis.Location = New System.Drawing.Point(680, 13)
+        Me.btnCikis.Name = "btnCikis"
+        Me.btnCikis.Size = New System.Drawing.Size(75, 25)
+        Me.btnCikis.TabIndex = 3
+        Me.btnCikis.TabStop = False
+        Me.btnCikis.Text = "&Çıkış"
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel3.Controls.Add(Me.Panel1)
+        Me.Panel3.Controls.Add(Me.chkSecKaldirOM)
+        Me.Panel3.Controls.Add(Me.Label4)
+        Me.Panel3.Controls.Add(Me.tvKulOnayMatrix)
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Panel3.Location = New System.Drawing.Point(0, 86)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(252, 451)
+        Me.Panel3.TabIndex = 53
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel1.Controls.Add(Me.rbOdeme)
+        Me.Panel1.Controls.Add(Me.rbSatici)
+        Me.Panel1.Location = New System.Drawing.Point(9, 8)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(227, 32)
+        Me.Panel1.TabIndex = 56
+        '
+        'rbOdeme
+        '
+        Me.rbOdeme.Checked = True
+        Me.rbOdeme.Location = New System.Drawing.Point(9, 4)
+        Me.rbOdeme.Name = "rbOdeme"
+        Me.rbOdeme.Size = New System.Drawing.Size(121, 24)
+        Me.rbOdeme.TabIndex = 3
+        Me.rbOdeme.TabStop = True
+        Me.rbOdeme.Text = "Ödemeler && Diğer"
+        '
+        'rbSatici
+        '
+        Me.rbSatici.Location = New System.Drawing.Point(140, 4)
+        Me.rbSatici.Name = "rbSatici"
+        Me.rbSatici.Size = New System.Drawing.Size(64, 24)
+        Me.rbSatici.TabIndex = 2
+        Me.rbSatici.Text = "Satıcılar"
+        '
+        'chkSecKaldirOM
+        '
+        Me.chkSecKaldirOM.BackColor = System.Drawing.Color.Transparent
+        Me.chkSecKaldirOM.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.chkSecKaldirOM.ForeColor = System.Drawing.Color.Black
+        Me.chkSecKaldirOM.Location = New System.Drawing.Point(9, 58)
+        Me.chkSecKaldirOM.Name = "chkSecKaldirOM"
+        Me.chkSecKaldirOM.Size = New System.Drawing.Size(81, 17)
+        Me.chkSecKaldirOM.TabIndex = 53
+        Me.chkSecKaldirOM.TabStop = False
+        Me.chkSecKaldirOM.Text = "Seç/Kaldır"
+        '
+        'Label4
+        '
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label4.ForeColor = System.Drawing.Color.Black
+        Me.Label4.Location = New System.Drawing.Point(104, 57)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(132, 18)
+        Me.Label4.TabIndex = 52
+        Me.Label4.Text = "Onaylama Yetki Listesi"
+        '
+        'tvKulOnayMatrix
+        '
+        Me.tvKulOnayMatrix.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.tvKulOnayMatrix.BackColor = System.Drawing.Color.White
+        Me.tvKulOnayMatrix.CheckBoxes = True
+        Me.tvKulOnayMatrix.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.tvKulOnayMatrix.ImageIndex = -1
+        Me.tvKulOnayMatrix.Location = New System.Drawing.Point(9, 80)
+        Me.tvKulOnayMatrix.Name = "tvKulOnayMatrix"
+        Me.tvKulOnayMatrix.SelectedImageIndex = -1
+        Me.tvKulOnayMatrix.Size = New System.Drawing.Size(227, 356)
+        Me.tvKulOnayMatrix.TabIndex = 3
+        '
+        'Panel4
+        '
+        Me.Panel4.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel4.Controls.Add(Me.chkSecKaldirOY)
+        Me.Panel4.Controls.Add(Me.Label5)
+        Me.Panel4.Controls.Add(Me.lvKulOnayYetki)
+        Me.Panel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Panel4.Location = New System.Drawing.Point(392, 86)
+        Me.Panel4.Name = "Panel4"
+        Me.Panel4.Size = New System.Drawing.Size(392, 451)
+        Me.Panel4.TabIndex = 54
+        '
+        'chkSecKaldirOY
+        '
+        Me.chkSecKaldirOY.BackColor = System.Drawing.Color.Transparent
+        Me.chkSecKaldirOY.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.chkSecKaldirOY.ForeColor = System.Drawing.Color.Black
+        Me.chkSecKaldirOY.Location = New System.Drawing.Point(13, 58)
+        Me.chkSecKaldirOY.Name = "chkSecKaldirOY"
+        Me.chkSecKaldirOY.Size = New System.Drawing.Size(81, 16)
+        Me.chkSecKaldirOY.TabIndex = 54
+        Me.chkSecKaldirOY.TabStop = False
+        Me.chkSecKaldirOY.Text = "Seç/Kaldır"
+        '
+        'Label5
+        '
+        Me.Label5.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label5.BackColor = System.Drawing.Color.Transparent
+        Me.Label5.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label5.ForeColor = System.Drawing.Color.Black
+        Me.Label5.Location = New System.Drawing.Point(204, 57)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(178, 18)
+        Me.Label5.TabIndex = 53
+        Me.Label5.Text = "Tanımlanan Onaylama Yetkileri"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'lvKulOnayYetki
+        '
+        Me.lvKulOnayYetki.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lvKulOnayYetki.BackColor = System.Drawing.Color.White
+        Me.lvKulOnayYetki.CheckBoxes = True
+        Me.lvKulOnayYetki.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.chOnayAd, Me.chOnayAlanRef, Me.chOnayIslemRef, Me.chIsaret, Me.chOnayLimit, Me.chOnaySeviyeRef, Me.chOnaySeviyeAd})
+        Me.lvKulOnayYetki.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.lvKulOnayYetki.FullRowSelect = True
+        Me.lvKulOnayYetki.GridLines = True
+        Me.lvKulOnayYetki.Location = New System.Drawing.Point(13, 80)
+        Me.lvKulOnayYetki.MultiSelect = False
+        Me.lvKulOnayYetki.Name = "lvKulOnayYetki"
+        Me.lvKulOnayYetki.Size = New System.Drawing.Size(369, 356)
+        Me.lvKulOnayYetki.TabIndex = 6
+        Me.lvKulOnayYetki.View = System.Windows.Forms.View.Details
+        '
+        'chOnayAd
+        '
+        Me.chOnayAd.Text = "Onay"
+        Me.chOnayAd.Width = 150
+        '
+        'chOnayAlanRef
+        '
+        Me.chOnayAlanRef.Text = "Onay Alanları"
+        Me.chOnayAlanRef.Width = 0
+        '
+        'chOnayIslemRef
+        '
+        Me.chOnayIslemRef.Text = "İşlem Tipi"
+        Me.chOnayIslemRef.Width = 0
+        '
+        'chIsaret
+        '
+        Me.chIsaret.Text = ""
+        Me.chIsaret.Width = 30
+        '
+        'chOnayLimit
+        '
+        Me.chOnayLimit.Text = "Limit"
+        Me.chOnayLimit.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.chOnayLimit.Width = 80
+        '
+        'chOnaySeviyeRef
+        '
+        Me.chOnaySeviyeRef.Text = "Onay Seviyesi"
+        Me.chOnaySeviyeRef.Width = 0
+        '
+        'chOnaySeviyeAd
+        '
+        Me.chOnaySeviyeAd.Text = "Onay Seviyesi"
+        Me.chOnaySeviyeAd.Width = 100
+        '
+        'Panel5
+        '
+        Me.Panel5.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel5.Controls.Add(Me.txtOnayLimit)
+        Me.Panel5.Controls.Add(Me.Label3)
+        Me.Panel5.Controls.Add(Me.Label1)
+        Me.Panel5.Controls.Add(Me.cbOnaySeviye)
+        Me.Panel5.Controls.Add(Me.txtOnayLimitx)
+        Me.Panel5.Controls.Add(Me.btnCikar)
+        Me.Panel5.Controls.Add(Me.btnEkle)
+        Me.Panel5.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel5.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Panel5.Location = New System.Drawing.Point(252, 86)
+        Me.Panel5.Name = "Panel5"
+        Me.Panel5.Size = New System.Drawing.Size(140, 451)
+        Me.Panel5.TabIndex = 55
+        '
+        'txtOnayLimit
+        '
+        Me.txtOnayLimit.AcceptsReturn = True
+        Me.txtOnayLimit.AcceptsTab = True
+        Me.txtOnayLimit.AllowNegative = True
+        Me.txtOnayLimit.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.txtOnayLimit.Location = New System.Drawing.Point(17, 257)
+        Me.txtOnayLimit.Name = "txtOnayLimit"
+        Me.txtOnayLimit.NumericPrecision = 20
+        Me.txtOnayLimit.NumericScaleOnFocus = 2
+        Me.txtOnayLimit.NumericScaleOnLostFocus = 2
+        Me.txtOnayLimit.NumericValue = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.txtOnayLimit.Size = New System.Drawing.Size(104, 20)
+        Me.txtOnayLimit.TabIndex = 56
+        Me.txtOnayLimit.TabStop = False
+        Me.txtOnayLimit.Text = "0"
+        Me.txtOnayLimit.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtOnayLimit.ZeroIsValid = True
+        '
+        'Label3
+        '
+        Me.Label3.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label3.Location = New System.Drawing.Point(17, 240)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(96, 16)
+        Me.Label3.TabIndex = 54
+        Me.Label3.Text = "Onay Limiti"
+        '
+        'Label1
+        '
+        Me.Label1.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label1.Location = New System.Drawing.Point(17, 188)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(91, 16)
+        Me.Label1.TabIndex = 53
+        Me.Label1.Text = "Onay Seviyesi"
+        '
+        'cbOnaySeviye
+        '
+        Me.cbOnaySeviye.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.cbOnaySeviye.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbOnaySeviye.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.cbOnaySeviye.Location = New System.Drawing.Point(17, 208)
+        Me.cbOnaySeviye.Name = "cbOnaySeviye"
+        Me.cbOnaySeviye.Size = New System.Drawing.Size(104, 22)
+        Me.cbOnaySeviye.TabIndex = 4
+        '
+        'txtOnayLimitx
+        '
+        Me.txtOnayLimitx.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.txtOnayLimitx.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.txtOnayLimitx.Location = New System.Drawing.Point(16, 56)
+        Me.txtOnayLimitx.Name = "txtOnayLimitx"
+        Me.txtOnayLimitx.Size = New System.Drawing.Size(104, 20)
+        Me.txtOnayLimitx.TabIndex = 5
+        Me.txtOnayLimitx.Text = ""
+        Me.txtOnayLimitx.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtOnayLimitx.Visible = False
+        '
+        'btnCikar
+        '
+        Me.btnCikar.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.btnCikar.BackColor = System.Drawing.Color.Gainsboro
+        Me.btnCikar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnCikar.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.btnCikar.ForeColor = System.Drawing.Color.Black
+        Me.btnCikar.Location = New System.Drawing.Point(25, 144)
+        Me.btnCikar.Name = "btnCikar"
+        Me.btnCikar.Size = New System.Drawing.Size(80, 20)
+        Me.btnCikar.TabIndex = 50
+        Me.btnCikar.TabStop = False
+        Me.btnCikar.Text = "<  Çıkar"
+        '
+        'btnEkle
+        '
+        Me.btnEkle.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.btnEkle.BackColor = System.Drawing.Color.Gainsboro
+        Me.btnEkle.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnEkle.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.btnEkle.ForeColor = System.Drawing.Color.Black
+        Me.btnEkle.Location = New System.Drawing.Point(25, 120)
+        Me.btnEkle.Name = "btnEkle"
+        Me.btnEkle.Size = New System.Drawing.Size(80, 20)
+        Me.btnEkle.TabIndex = 49
+        Me.btnEkle.TabStop = False
+        Me.btnEkle.Text = "> Ekle"
+        '
+        'BlendPanel1
+        '
+        Me.BlendPanel1.Blend = New VbPowerPack.BlendFill(VbPowerPack.BlendStyle.Vertical, System.Drawing.SystemColors.ActiveCaption, System.Drawing.Color.PowderBlue)
+        Me.BlendPanel1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.BlendPanel1.Controls.Add(Me.Label8)
+        Me.BlendPanel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.BlendPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.BlendPanel1.Name = "BlendPanel1"
+        Me.BlendPanel1.Size = New System.Drawing.Size(784, 25)
+        Me.BlendPanel1.TabIndex = 56
+        '
+        'Label8
+        '
+        Me.Label8.BackColor = System.Drawing.Color.Transparent
+        Me.Label8.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label8.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label8.ForeColor = System.Drawing.Color.White
+        Me.Label8.Location = New System.Drawing.Point(0, 0)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(780, 21)
+        Me.Label8.TabIndex = 4
+        Me.Label8.Text = "Kullanıcı Onaylama Yetkileri"
+        Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Panel6
+        '
+        Me.Panel6.BackColor = System.Drawing.Color.Gainsboro
+        Me.Panel6.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel6.Controls.Add(Me.Label6)
+        Me.Panel6.Controls.Add(Me.cbKulRef)
+        Me.Panel6.Controls.Add(Me.Label7)
+        Me.Panel6.Controls.Add(Me.cbFirma)
+        Me.Panel6.Controls.Add(Me.Label2)
+        Me.Panel6.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel6.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Panel6.Location = New System.Drawing.Point(0, 25)
+        Me.Panel6.Name = "Panel6"
+        Me.Panel6.Size = New System.Drawing.Size(784, 61)
+        Me.Panel6.TabIndex = 58
+        '
+        'Label6
+        '
+        Me.Label6.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label6.BackColor = System.Drawing.Color.Transparent
+        Me.Label6.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.Black
+        Me.Label6.Location = New System.Drawing.Point(326, 9)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(440, 40)
+        Me.Label6.TabIndex = 58
+        Me.Label6.Text = "Ödemelerin Onay Kuralları her Firma ve Kullanıcı için ayrı tanımlanır. Satıcıların Onay Kuralları Firma bağımsızdır."
+        '
+        'cbKulRef
+        '
+        Me.cbKulRef.BackColor = System.Drawing.Color.White
+        Me.cbKulRef.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbKulRef.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.cbKulRef.Location = New System.Drawing.Point(86, 6)
+        Me.cbKulRef.Name = "cbKulRef"
+        Me.cbKulRef.Size = New System.Drawing.Size(149, 22)
+        Me.cbKulRef.TabIndex = 54
+        '
+        'Label7
+        '
+        Me.Label7.BackColor = System.Drawing.Color.Transparent
+        Me.Label7.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label7.ForeColor = System.Drawing.Color.Black
+        Me.Label7.Location = New System.Drawing.Point(14, 8)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(70, 16)
+        Me.Label7.TabIndex = 57
+        Me.Label7.Text = "Kullanıcılar"
+        '
+        'cbFirma
+        '
+        Me.cbFirma.BackColor = System.Drawing.Color.White
+        Me.cbFirma.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbFirma.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.cbFirma.Location = New System.Drawing.Point(86, 29)
+        Me.cbFirma.Name = "cbFirma"
+        Me.cbFirma.Size = New System.Drawing.Size(227, 22)
+        Me.cbFirma.TabIndex = 55
+        '
+        'Label2
+        '
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Black
+        Me.Label2.Location = New System.Drawing.Point(14, 31)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(70, 16)
+        Me.Label2.TabIndex = 56
+        Me.Label2.Text = "Firmalar"
+        '
+        'frmKulOnayTanim
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.BackColor = System.Drawing.SystemColors.Control
+        Me.CancelButton = Me.btnCikis
+        Me.ClientSize = New System.Drawing.Size(784, 589)
+        Me.Controls.Add(Me.Panel4)
+        Me.Controls.Add(Me.Panel5)
+        Me.Controls.Add(Me.Panel3)
+        Me.Controls.Add(Me.Panel6)
+        Me.Controls.Add(Me.BlendPanel1)
+        Me.Controls.Add(Me.Panel2)
+        Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmKulOnayTanim"
+        Me.Text = "Kullanıcılara Onaylama Yetkilerinin Tanıtıldığı Ekran"
+        Me.Panel2.ResumeLayout(False)
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel4.ResumeLayout(False)
+        Me.Panel5.ResumeLayout(False)
+        Me.BlendPanel1.ResumeLayout(False)
+        Me.Panel6.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class
