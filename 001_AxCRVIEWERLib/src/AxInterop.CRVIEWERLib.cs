@@ -213,55 +213,55 @@ namespace AxCRVIEWERLib {
             this.parent = parent;
         }
 
-        public virtual void CloseButtonClicked(out bool useDefault) {
+        public virtual void CloseButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_CloseButtonClickedEvent e = new _ICRViewerEvents_CloseButtonClickedEvent();
             parent.RaiseOnCloseButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void FirstPageButtonClicked(out bool useDefault) {
+        public virtual void FirstPageButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_FirstPageButtonClickedEvent e = new _ICRViewerEvents_FirstPageButtonClickedEvent();
             parent.RaiseOnFirstPageButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void LastPageButtonClicked(out bool useDefault) {
+        public virtual void LastPageButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_LastPageButtonClickedEvent e = new _ICRViewerEvents_LastPageButtonClickedEvent();
             parent.RaiseOnLastPageButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void PrevPageButtonClicked(out bool useDefault) {
+        public virtual void PrevPageButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_PrevPageButtonClickedEvent e = new _ICRViewerEvents_PrevPageButtonClickedEvent();
             parent.RaiseOnPrevPageButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void NextPageButtonClicked(out bool useDefault) {
+        public virtual void NextPageButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_NextPageButtonClickedEvent e = new _ICRViewerEvents_NextPageButtonClickedEvent();
             parent.RaiseOnNextPageButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void GoToPageNClicked(out bool useDefault, short pageNumber) {
+        public virtual void GoToPageNClicked(ref bool useDefault, short pageNumber) {
             _ICRViewerEvents_GoToPageNClickedEvent e = new _ICRViewerEvents_GoToPageNClickedEvent(pageNumber);
             parent.RaiseOnGoToPageNClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void StopButtonClicked(CRVIEWERLib.CRLoadingType loadingType, out bool useDefault) {
+        public virtual void StopButtonClicked(CRVIEWERLib.CRLoadingType loadingType, ref bool useDefault) {
             _ICRViewerEvents_StopButtonClickedEvent e = new _ICRViewerEvents_StopButtonClickedEvent(loadingType);
             parent.RaiseOnStopButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void RefreshButtonClicked(out bool useDefault) {
+        public virtual void RefreshButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_RefreshButtonClickedEvent e = new _ICRViewerEvents_RefreshButtonClickedEvent();
             parent.RaiseOnRefreshButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void PrintButtonClicked(out bool useDefault) {
+        public virtual void PrintButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_PrintButtonClickedEvent e = new _ICRViewerEvents_PrintButtonClickedEvent();
             parent.RaiseOnPrintButtonClicked(parent, e);
             useDefault = e.useDefault;
@@ -277,54 +277,54 @@ namespace AxCRVIEWERLib {
             parent.RaiseOnZoomLevelChanged(parent, e);
         }
 
-        public virtual void SearchButtonClicked(string searchText, out bool useDefault) {
+        public virtual void SearchButtonClicked(string searchText, ref bool useDefault) {
             _ICRViewerEvents_SearchButtonClickedEvent e = new _ICRViewerEvents_SearchButtonClickedEvent(searchText);
             parent.RaiseOnSearchButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void DrillOnGroup(ref object groupNameList, CRVIEWERLib.CRDrillType drillType, out bool useDefault) {
+        public virtual void DrillOnGroup(ref object groupNameList, CRVIEWERLib.CRDrillType drillType, ref bool useDefault) {
             _ICRViewerEvents_DrillOnGroupEvent e = new _ICRViewerEvents_DrillOnGroupEvent(groupNameList, drillType);
             parent.RaiseOnDrillOnGroup(parent, e);
             groupNameList = e.groupNameList;
             useDefault = e.useDefault;
         }
 
-        public virtual void DrillOnDetail(ref object fieldValues, int selectedFieldIndex, out bool useDefault) {
+        public virtual void DrillOnDetail(ref object fieldValues, int selectedFieldIndex, ref bool useDefault) {
             _ICRViewerEvents_DrillOnDetailEvent e = new _ICRViewerEvents_DrillOnDetailEvent(fieldValues, selectedFieldIndex);
             parent.RaiseOnDrillOnDetail(parent, e);
             fieldValues = e.fieldValues;
             useDefault = e.useDefault;
         }
 
-        public virtual void ShowGroup(ref object groupNameList, out bool useDefault) {
+        public virtual void ShowGroup(ref object groupNameList, ref bool useDefault) {
             _ICRViewerEvents_ShowGroupEvent e = new _ICRViewerEvents_ShowGroupEvent(groupNameList);
             parent.RaiseOnShowGroupEvent(parent, e);
             groupNameList = e.groupNameList;
             useDefault = e.useDefault;
         }
 
-        public virtual void SelectionFormulaButtonClicked(out string selctionFormula, out bool useDefault) {
+        public virtual void SelectionFormulaButtonClicked(ref string selctionFormula, ref bool useDefault) {
             _ICRViewerEvents_SelectionFormulaButtonClickedEvent e = new _ICRViewerEvents_SelectionFormulaButtonClickedEvent();
             parent.RaiseOnSelectionFormulaButtonClicked(parent, e);
             selctionFormula = e.selctionFormula;
             useDefault = e.useDefault;
         }
 
-        public virtual void SelectionFormulaBuilt(string selctionFormula, out bool useDefault) {
+        public virtual void SelectionFormulaBuilt(string selctionFormula, ref bool useDefault) {
             _ICRViewerEvents_SelectionFormulaBuiltEvent e = new _ICRViewerEvents_SelectionFormulaBuiltEvent(selctionFormula);
             parent.RaiseOnSelectionFormulaBuilt(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void Clicked(int x, int y, ref object eventInfo, out bool useDefault) {
+        public virtual void Clicked(int x, int y, ref object eventInfo, ref bool useDefault) {
             _ICRViewerEvents_ClickedEvent e = new _ICRViewerEvents_ClickedEvent(x, y, eventInfo);
             parent.RaiseOnClicked(parent, e);
             eventInfo = e.eventInfo;
             useDefault = e.useDefault;
         }
 
-        public virtual void DblClicked(int x, int y, ref object eventInfo, out bool useDefault) {
+        public virtual void DblClicked(int x, int y, ref object eventInfo, ref bool useDefault) {
             _ICRViewerEvents_DblClickedEvent e = new _ICRViewerEvents_DblClickedEvent(x, y, eventInfo);
             parent.RaiseOnDblClicked(parent, e);
             eventInfo = e.eventInfo;
@@ -351,32 +351,32 @@ namespace AxCRVIEWERLib {
             parent.RaiseOnViewChanged(parent, e);
         }
 
-        public virtual void OnReportSourceError(string errorMsg, int errorCode, out bool useDefault) {
+        public virtual void OnReportSourceError(string errorMsg, int errorCode, ref bool useDefault) {
             _ICRViewerEvents_OnReportSourceErrorEvent e = new _ICRViewerEvents_OnReportSourceErrorEvent(errorMsg, errorCode);
             parent.RaiseOnOnReportSourceError(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void ExportButtonClicked(out bool useDefault) {
+        public virtual void ExportButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_ExportButtonClickedEvent e = new _ICRViewerEvents_ExportButtonClickedEvent();
             parent.RaiseOnExportButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void SearchExpertButtonClicked(out bool useDefault) {
+        public virtual void SearchExpertButtonClicked(ref bool useDefault) {
             _ICRViewerEvents_SearchExpertButtonClickedEvent e = new _ICRViewerEvents_SearchExpertButtonClickedEvent();
             parent.RaiseOnSearchExpertButtonClicked(parent, e);
             useDefault = e.useDefault;
         }
 
 
-        public virtual void DrillOnGraph(int pageNumber, int x, int y, out bool useDefault) {
+        public virtual void DrillOnGraph(int pageNumber, int x, int y, ref bool useDefault) {
             _ICRViewerEvents_DrillOnGraphEvent e = new _ICRViewerEvents_DrillOnGraphEvent(pageNumber, x, y);
             parent.RaiseOnDrillOnGraph(parent, e);
             useDefault = e.useDefault;
         }
 
-        public virtual void DrillOnSubreport(ref object groupNameList, string subreportName, string title, int pageNumber, int index, out bool useDefault) {
+        public virtual void DrillOnSubreport(ref object groupNameList, string subreportName, string title, int pageNumber, int index, ref bool useDefault) {
             _ICRViewerEvents_DrillOnSubreportEvent e = new _ICRViewerEvents_DrillOnSubreportEvent(groupNameList, subreportName, title, pageNumber, index);
             parent.RaiseOnDrillOnSubreport(parent, e);
             groupNameList = e.groupNameList;

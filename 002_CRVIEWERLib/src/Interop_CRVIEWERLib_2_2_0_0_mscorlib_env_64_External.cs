@@ -127,43 +127,43 @@ namespace CRVIEWERLib
     public interface _ICRViewerEvents
     {
         [DispId(0x191), PreserveSig]
-        void CloseButtonClicked(out bool UseDefault);
+        void CloseButtonClicked(ref bool UseDefault);
         [DispId(0x192), PreserveSig]
-        void FirstPageButtonClicked(out bool UseDefault);
+        void FirstPageButtonClicked(ref bool UseDefault);
         [DispId(0x193), PreserveSig]
-        void LastPageButtonClicked(out bool UseDefault);
+        void LastPageButtonClicked(ref bool UseDefault);
         [DispId(0x194), PreserveSig]
-        void PrevPageButtonClicked(out bool UseDefault);
+        void PrevPageButtonClicked(ref bool UseDefault);
         [DispId(0x195), PreserveSig]
-        void NextPageButtonClicked(out bool UseDefault);
+        void NextPageButtonClicked(ref bool UseDefault);
         [DispId(0x196), PreserveSig]
-        void GoToPageNClicked(out bool UseDefault, [In] short PageNumber);
+        void GoToPageNClicked(ref bool UseDefault, [In] short PageNumber);
         [DispId(0x197), PreserveSig]
-        void StopButtonClicked([In] CRLoadingType loadingType, out bool UseDefault);
+        void StopButtonClicked([In] CRLoadingType loadingType, ref bool UseDefault);
         [DispId(0x198), PreserveSig]
-        void RefreshButtonClicked(out bool UseDefault);
+        void RefreshButtonClicked(ref bool UseDefault);
         [DispId(0x199), PreserveSig]
-        void PrintButtonClicked(out bool UseDefault);
+        void PrintButtonClicked(ref bool UseDefault);
         [DispId(410), PreserveSig]
         void GroupTreeButtonClicked([In] bool Visible);
         [DispId(0x19b), PreserveSig]
         void ZoomLevelChanged([In] short ZoomLevel);
         [DispId(0x19c), PreserveSig]
-        void SearchButtonClicked([In, MarshalAs(UnmanagedType.BStr)] string searchText, out bool UseDefault);
+        void SearchButtonClicked([In, MarshalAs(UnmanagedType.BStr)] string searchText, ref bool UseDefault);
         [DispId(0x19d), PreserveSig]
-        void DrillOnGroup([In, MarshalAs(UnmanagedType.Struct)] ref object GroupNameList, [In] CRDrillType DrillType, out bool UseDefault);
+        void DrillOnGroup([In, MarshalAs(UnmanagedType.Struct)] ref object GroupNameList, [In] CRDrillType DrillType, ref bool UseDefault);
         [DispId(0x19e), PreserveSig]
-        void DrillOnDetail([In, MarshalAs(UnmanagedType.Struct)] ref object FieldValues, [In] int SelectedFieldIndex, out bool UseDefault);
+        void DrillOnDetail([In, MarshalAs(UnmanagedType.Struct)] ref object FieldValues, [In] int SelectedFieldIndex, ref bool UseDefault);
         [DispId(0x19f), PreserveSig]
-        void ShowGroup([In, MarshalAs(UnmanagedType.Struct)] ref object GroupNameList, out bool UseDefault);
+        void ShowGroup([In, MarshalAs(UnmanagedType.Struct)] ref object GroupNameList, ref bool UseDefault);
         [DispId(0x1a0), PreserveSig]
-        void SelectionFormulaButtonClicked([MarshalAs(UnmanagedType.BStr)] out string selctionFormula, out bool UseDefault);
+        void SelectionFormulaButtonClicked([MarshalAs(UnmanagedType.BStr)] ref string selctionFormula, ref bool UseDefault);
         [DispId(0x1a1), PreserveSig]
-        void SelectionFormulaBuilt([In, MarshalAs(UnmanagedType.BStr)] string selctionFormula, out bool UseDefault);
+        void SelectionFormulaBuilt([In, MarshalAs(UnmanagedType.BStr)] string selctionFormula, ref bool UseDefault);
         [DispId(0x1a2), PreserveSig]
-        void Clicked([In] int x, [In] int y, [In, MarshalAs(UnmanagedType.Struct)] ref object EventInfo, out bool UseDefault);
+        void Clicked([In] int x, [In] int y, [In, MarshalAs(UnmanagedType.Struct)] ref object EventInfo, ref bool UseDefault);
         [DispId(0x1a3), PreserveSig]
-        void DblClicked([In] int x, [In] int y, [In, MarshalAs(UnmanagedType.Struct)] ref object EventInfo, out bool UseDefault);
+        void DblClicked([In] int x, [In] int y, [In, MarshalAs(UnmanagedType.Struct)] ref object EventInfo, ref bool UseDefault);
         [DispId(0x1a4), PreserveSig]
         void DownloadStarted([In] CRLoadingType loadingType);
         [DispId(0x1a5), PreserveSig]
@@ -173,15 +173,15 @@ namespace CRVIEWERLib
         [DispId(0x1a7), PreserveSig]
         void ViewChanged([In] int oldViewIndex, [In] int newViewIndex);
         [DispId(0x1a8), PreserveSig]
-        void OnReportSourceError([In, MarshalAs(UnmanagedType.BStr)] string errorMsg, [In] int errorCode, out bool UseDefault);
+        void OnReportSourceError([In, MarshalAs(UnmanagedType.BStr)] string errorMsg, [In] int errorCode, ref bool UseDefault);
         [DispId(0x1a9), PreserveSig]
-        void ExportButtonClicked(out bool UseDefault);
+        void ExportButtonClicked(ref bool UseDefault);
         [DispId(0x1aa), PreserveSig]
-        void SearchExpertButtonClicked(out bool UseDefault);
+        void SearchExpertButtonClicked(ref bool UseDefault);
         [DispId(0x1ab), PreserveSig]
-        void DrillOnGraph([In] int PageNumber, [In] int x, [In] int y, out bool UseDefault);
+        void DrillOnGraph([In] int PageNumber, [In] int x, [In] int y, ref bool UseDefault);
         [DispId(0x1ac), PreserveSig]
-        void DrillOnSubreport([In, MarshalAs(UnmanagedType.Struct)] ref object GroupNameList, [In, MarshalAs(UnmanagedType.BStr)] string SubreportName, [In, MarshalAs(UnmanagedType.BStr)] string Title, [In] int PageNumber, [In] int Index, out bool UseDefault);
+        void DrillOnSubreport([In, MarshalAs(UnmanagedType.Struct)] ref object GroupNameList, [In, MarshalAs(UnmanagedType.BStr)] string SubreportName, [In, MarshalAs(UnmanagedType.BStr)] string Title, [In] int PageNumber, [In] int Index, ref bool UseDefault);
     }
 
     [ComVisible(false)]

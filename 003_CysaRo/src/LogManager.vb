@@ -56,13 +56,26 @@ Public Class LogManager
     Public Enum LogType
         LogError
         LogInfo
+        [Error]
+        Err
+        Errors
+        ErrorLog
+        Exception
+        Bug
+        Critical
+        DB
+        Medium
+        Path
+        HATA
+        WinForm
+        Application
     End Enum
 
     ''' <summary>
-    ''' Writes one line: timestamp, then type name (LogError or LogInfo), then class name and
+    ''' Writes one line: timestamp, then the type's name, then class name and
     ''' message.
     ''' </summary>
-    Public Shared Sub Log(ByVal ClassName As String, ByVal Message As String, ByVal LogTypes As LogType)
+    Public Shared Sub Log(ByVal ClassName As String, ByVal Message As String, Optional ByVal LogTypes As LogType = LogType.LogError)
         Dim FO As FileStream = Nothing
         Dim SW As StreamWriter = Nothing
         Try

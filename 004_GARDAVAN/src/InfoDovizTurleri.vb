@@ -2,7 +2,7 @@
 ''' Holds one currency type; every field is a String and stays Nothing until assigned.
 ''' </summary>
 Public Class InfoDovizTurleri
-    Public DovizRef As String
+    Public Property DovizRef As String
     Public DovizAd As String
     Public DovizAdInt As String
     Public DovizKodWelveto As String

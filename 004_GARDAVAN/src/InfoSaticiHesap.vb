@@ -9,6 +9,6 @@ Public Class InfoSaticiHesap
     ''' </summary>
     Public DovizAd As String
     Public HesapTip As String
-    Public SaticiHspRef As String
+    Public Property SaticiHspRef As String
     Public DovizRef As String
 End Class

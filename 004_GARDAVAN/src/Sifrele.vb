@@ -7,10 +7,10 @@ Module Sifrele
 
         Dim td As New cls_TriDes
         Dim sonuc As String = td.Encrypt_Stream(pUrf, Mykey, pDosyaOrg, pDosyaSifreli)
-        If sonuc = "0" Then
+        If sonuc <> "0" Then
             sifreleTxt = False
         Else
-            ' The plain original is deleted only after a non-"0" result.
+            ' The plain original is deleted only after the "0" (success) result.
             Call System.IO.File.Delete(pDosyaOrg)
             sifreleTxt = True
         End If

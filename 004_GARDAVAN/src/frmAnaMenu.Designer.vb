@@ -68,6 +68,7 @@ Partial Class frmAnaMenu
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents lblOdemeExp As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblSablonExp As System.Windows.Forms.LinkLabel
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents lblVersiyon As System.Windows.Forms.Label
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
@@ -98,6 +99,7 @@ Partial Class frmAnaMenu
         Me.tfExport = New VbPowerPack.TaskFrame
         Me.Label1 = New System.Windows.Forms.Label
         Me.lblOdemeExp = New System.Windows.Forms.LinkLabel
+        Me.lblSablonExp = New System.Windows.Forms.LinkLabel
         Me.Label6 = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
         Me.lblSablon = New System.Windows.Forms.LinkLabel
@@ -426,6 +428,7 @@ Partial Class frmAnaMenu
         Me.tfExport.CaptionHighlightColor = System.Drawing.Color.Red
         Me.tfExport.Controls.Add(Me.Label1)
         Me.tfExport.Controls.Add(Me.lblOdemeExp)
+        Me.tfExport.Controls.Add(Me.lblSablonExp)
         Me.tfExport.Controls.Add(Me.Label6)
         Me.tfExport.Controls.Add(Me.Label3)
         Me.tfExport.Controls.Add(Me.lblSablon)
@@ -436,7 +439,7 @@ Partial Class frmAnaMenu
         Me.tfExport.Image = CType(resources.GetObject("tfExport.Image"), System.Drawing.Image)
         Me.tfExport.Location = New System.Drawing.Point(12, 388)
         Me.tfExport.Name = "tfExport"
-        Me.tfExport.Size = New System.Drawing.Size(179, 160)
+        Me.tfExport.Size = New System.Drawing.Size(179, 183)
         Me.tfExport.TabIndex = 28
         Me.tfExport.Text = "Veri Aktarım"
         '
@@ -465,6 +468,20 @@ Partial Class frmAnaMenu
         Me.lblOdemeExp.TabStop = True
         Me.lblOdemeExp.Text = " Ödeme Bilgilerini Aktarma"
         Me.lblOdemeExp.VisitedLinkColor = System.Drawing.Color.Red
+        '
+        'lblSablonExp
+        '
+        Me.lblSablonExp.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        Me.lblSablonExp.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.lblSablonExp.LinkBehavior = System.Windows.Forms.LinkBehavior.NeverUnderline
+        Me.lblSablonExp.LinkColor = System.Drawing.SystemColors.ActiveCaption
+        Me.lblSablonExp.Location = New System.Drawing.Point(24, 153)
+        Me.lblSablonExp.Name = "lblSablonExp"
+        Me.lblSablonExp.Size = New System.Drawing.Size(169, 16)
+        Me.lblSablonExp.TabIndex = 300
+        Me.lblSablonExp.TabStop = True
+        Me.lblSablonExp.Text = " Aktarım Şablonu Tanımlama"
+        Me.lblSablonExp.VisitedLinkColor = System.Drawing.Color.Red
         '
         'Label6
         '

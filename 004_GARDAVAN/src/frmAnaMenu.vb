@@ -688,7 +688,7 @@ Public Class frmAnaMenu
         End Try
     End Sub
 
-    Private Sub lblSablonExp_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lblSablonExp_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblSablonExp.LinkClicked
         Try
             If cls_Forms.fSablonExp.Name <> "" Then
                 cls_Forms.fSablonExp.Activate()

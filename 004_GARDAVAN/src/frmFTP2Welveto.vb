@@ -139,34 +139,34 @@ Public Class frmFTP2Welveto
         End Try
     End Sub
     ''' <summary>
-    ''' Each of these handlers rewrites the whole log text and then selects all of it so the box
+    ''' Each of these handlers appends a line to the log text and then selects all of it so the box
     ''' scrolls to the newest line.
     ''' </summary>
     Private Sub OnSendFile(ByVal sender As Object, ByVal e As PutFileargs)
-        txtLog.Text = txtLog.Text & vbCrLf & "* Send State=" + e.Data.ToString
+        txtLog.AppendText(vbCrLf & "* Send State=" + e.Data.ToString)
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
     End Sub
 
     Private Sub OnGetFile(ByVal sender As Object, ByVal e As GetFileargs)
-        txtLog.Text = txtLog.Text & vbCrLf & "* GetFile State=" + e.Data.ToString
+        txtLog.AppendText(vbCrLf & "* GetFile State=" + e.Data.ToString)
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
     End Sub
 
     Private Sub OnTCPHandlerReturnCodes(ByVal sender As Object, ByVal e As Args)
-        txtLog.Text = txtLog.Text & vbCrLf & "* " & e.Data
+        txtLog.AppendText(vbCrLf & "* " & e.Data)
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
     End Sub
 
     Private Sub OnConnectionState(ByVal sender As Object, ByVal e As Connectargs)
-        txtLog.Text = txtLog.Text & vbCrLf & "* Connection State=" + e.Data.ToString
+        txtLog.AppendText(vbCrLf & "* Connection State=" + e.Data.ToString)
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
     End Sub
     Private Sub OnLoginState(ByVal sender As Object, ByVal e As Loginargs)
-        txtLog.Text = txtLog.Text & vbCrLf & "* Logon State=" + e.Data.ToString
+        txtLog.AppendText(vbCrLf & "* Logon State=" + e.Data.ToString)
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
     End Sub
@@ -245,6 +245,8 @@ Public Class frmFTP2Welveto
             AddHandler clsHand.OnTcpEvent, AddressOf OnTCPHandlerReturnCodes
             AddHandler clsHand.OnconnectionState, AddressOf OnConnectionState
             AddHandler clsHand.OnLoginState, AddressOf OnLoginState
+            AddHandler clsHand.OnSendFile, AddressOf OnSendFile
+            AddHandler clsHand.OnGetFile, AddressOf OnGetFile
 
             Dim pHata As String = "Hata Yeri : frmFTP" + vbCr + "Hata fonksiyonu : btnBaglan_Click()" + vbCr + "<Bağlanamadı>" + vbCr
             Try

@@ -560,7 +560,7 @@ Partial Class frmSablonExp
         '
         'cbSablonRef
         '
-        Me.cbSablonRef.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbSablonRef.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         Me.cbSablonRef.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
         Me.cbSablonRef.Location = New System.Drawing.Point(296, 28)
         Me.cbSablonRef.Name = "cbSablonRef"

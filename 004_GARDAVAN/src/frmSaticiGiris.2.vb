@@ -211,7 +211,7 @@ Partial Public Class frmSaticiGiris
             cbBankaKod.SelectedValue = dr("BankaKod")
 
             Call subeDoldur(n2l(dr("BankaKod")), 0)
-            cbSubeAd.SelectedValue = n2l(dr("SubeKod").ToString)
+            cbSubeAd.SelectedValue = n2i(dr("SubeKod").ToString)
 
         End If
 

@@ -154,13 +154,13 @@ Partial Public Class frmSaticiGiris
         End If
 
         'Kayıt ekleme yada Reddedilmiş kayıtta değişiklik yapılmak isteniyor
-        katsayi = OnayYetki.onayHrkSor(txtSaticiRef.Text, 0, 1, 1, 0)
+        katsayi = OnayYetki.onayHrkSor(n2l(txtSaticiRef.Text), 0, 1, 1, 0)
         ' Each case below leaves mesaj unassigned when it sets no text, and VB's = treats a
         ' Nothing string as equal to "", so the last-action check at the next If still runs.
         Select Case katsayi
             Case 1  'Yol-4 ONAY HİYERARŞİSİ İLEREDEDİ ONAY İŞLEMLERİNE GİRMİŞ OLMASI
                 'Kayıt Onay işlemlerine girmiş ama daha 1. onay aşamasındayken kullanıcı tekrar değişiklik yapmak istiyor
-                katsayi = OnayYetki.onayHrkSor(txtSaticiRef.Text, 0, 2, 1, 1)
+                katsayi = OnayYetki.onayHrkSor(n2l(txtSaticiRef.Text), 0, 1, 1, 1)
                 If katsayi <> -1 Then
                     'Kayıt gene de tekrar onay aşamasına girecek, kullanıcı buna razı mı önceden haber ver ki yapılan değişikliklerden vaz geçsin
                     mesaj = "Kayıt Onaylama İşlemine başlamış" & Chr(13) & _
@@ -184,7 +184,7 @@ Partial Public Class frmSaticiGiris
         'a) Onaylanmış bir kayıt değiştirilirse
         'b) Reddedilmiş bir kayıt değiştirilirse
         If mesaj = "" Then
-            katsayi = OnayYetki.onayHrkSor_SonIslem(txtSaticiRef.Text, 0, 1, 1, 0)
+            katsayi = OnayYetki.onayHrkSor_SonIslem(n2l(txtSaticiRef.Text), 0, 1, 1, 0)
             Select Case katsayi
                 Case 3
                     mesaj = "ONAYLANMIŞ bir Satıcı üzerinde değişiklik yapıyorsunuz" & Chr(13) & _

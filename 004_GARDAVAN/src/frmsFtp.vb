@@ -144,7 +144,7 @@ Public Class frmsFtp
     End Sub
     Public Sub ResponseRead(ByVal sender As Object, ByVal e As Rebex.Net.SftpResponseReadEventArgs)
         ' SelectAll followed by ScrollToCaret keeps the newest line in view.
-        Me.txtLog.Text += vbCrLf + "* " + e.Response
+        Me.txtLog.AppendText(vbCrLf + "* " + e.Response)
         Me.txtLog.SelectAll()
         Me.txtLog.ScrollToCaret()
     End Sub
@@ -162,7 +162,7 @@ Public Class frmsFtp
             End If
         End If
 
-        Me.txtLog.Text += vbCrLf + "* Send State=" + cmd
+        Me.txtLog.AppendText(vbCrLf + "* Send State=" + cmd)
         Me.txtLog.SelectAll()
         Me.txtLog.ScrollToCaret()
 
@@ -174,14 +174,14 @@ Public Class frmsFtp
         If (Not e.Finished) Then
             If e.State = Rebex.Net.SftpTransferState.Downloading _
             OrElse e.State = Rebex.Net.SftpTransferState.Uploading Then
-                Me.txtLog.Text += vbCrLf + "* Transfer Progress : " + e.BytesTransferred.ToString() + " bytes"
+                Me.txtLog.AppendText(vbCrLf + "* Transfer Progress : " + e.BytesTransferred.ToString() + " bytes")
                 Me.txtLog.SelectAll()
                 Me.txtLog.ScrollToCaret()
             End If
         End If
     End Sub
     Public Sub StateChanged(ByVal sender As Object, ByVal e As Rebex.Net.SftpStateChangedEventArgs)
-        Me.txtLog.Text += vbCrLf + "* Logon State=" + e.NewState.ToString()
+        Me.txtLog.AppendText(vbCrLf + "* Logon State=" + e.NewState.ToString())
         Me.txtLog.SelectAll()
         Me.txtLog.ScrollToCaret()
 

@@ -119,9 +119,9 @@ Partial Public Class mail
                 ' If the connection is already open, no log row is written.
                 If cnnAcc.State <> ConnectionState.Open Then
                     If connect_DB() Then
-                        SQLstr = "INSERT INTO Odeme_Log (LogIslemRef, LogTarih, LogKulRef)"
+                        SQLstr = "INSERT INTO Odeme_Log "
                         ' AKulRef and pOdemeRef must be set by the host before sending.
-                        SQLstr = SQLstr & "Select Odeme.*, 6 , Now() , " & AKulRef & " From Odeme Where OdemeRef = " & pOdemeRef
+                        SQLstr = SQLstr & "Select Null, Odeme.*, 6 , Now() , " & AKulRef & " From Odeme Where OdemeRef = " & pOdemeRef
 
                         cmdLog.Connection = cnnAcc
                         cmdLog.CommandText = SQLstr
@@ -144,8 +144,8 @@ Partial Public Class mail
                 ' The result is ignored here; a failed open shows up as the command error below.
                 connect_DB()
 
-                SQLstr = "INSERT INTO Odeme_Log (LogIslemRef, LogTarih, LogKulRef)"
-                SQLstr = SQLstr & "Select Odeme.*, 6 , Now() , " & AKulRef & " From Odeme Where OdemeRef = " & pOdemeRef
+                SQLstr = "INSERT INTO Odeme_Log "
+                SQLstr = SQLstr & "Select Null, Odeme.*, 6 , Now() , " & AKulRef & " From Odeme Where OdemeRef = " & pOdemeRef
 
                 cmdLog.Connection = cnnAcc
                 cmdLog.CommandText = SQLstr
