@@ -1075,7 +1075,7 @@ Public Class frmBankaSube
         txtSubeKod.Text = lvSube.SelectedItems(0).SubItems(1).Text
         txtSubeAd.Text = lvSube.SelectedItems(0).SubItems(2).Text
         ' Selects the city by the SehirKod held in hidden column 3.
-        cbSehirKod.SelectedValue = lvSube.SelectedItems(0).SubItems(3).Text
+        cbSehirKod.SelectedValue = CInt(lvSube.SelectedItems(0).SubItems(3).Text)
     End Sub
 
     '------------------------TEMİZLE BUTTONLARI CLICK TEMİZLER -------------------

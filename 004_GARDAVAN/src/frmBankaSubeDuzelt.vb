@@ -241,7 +241,7 @@ Public Class frmBankaSubeDuzelt
                 ' A null flag, from a missing bank row, is not "0" and is shown as deleted.
                 If dr("SilindiBanka").ToString = "0" Then 'banka kaydı silinmemişse tekrar gelecek.
                     lblBankaOldStcImg.Text = ""
-                    cbBankaKod.SelectedValue = dr("BankaKod").ToString
+                    cbBankaKod.SelectedValue = dr("BankaKod")
                 Else
                     lblBankaOldStcImg.Text = "X"
                     cbBankaKod.SelectedIndex = -1 'bankanın durumuna göre şube filtersiz gelecek.
@@ -258,7 +258,7 @@ Public Class frmBankaSubeDuzelt
                     lblSubeOldStcImg.Text = ""
                     ' Through cbSubeAd_SelectedValueChanged this also writes the branch code into
                     ' txtSubeKod.
-                    cbSubeAd.SelectedValue = dr("SubeKod").ToString
+                    cbSubeAd.SelectedValue = dr("SubeKod")
                 Else
                     lblSubeOldStcImg.Text = "X"
                     cbSubeAd.SelectedIndex = -1 'sube filtersiz geliyor
@@ -318,7 +318,7 @@ Public Class frmBankaSubeDuzelt
                 lblBankaOldOdm.Text = dr("BankaAd").ToString
                 If dr("SilindiBanka").ToString = "0" Then
                     lblBankaOldOdmImg.Text = ""
-                    cbBankaKodOdm.SelectedValue = dr("BankaKod").ToString
+                    cbBankaKodOdm.SelectedValue = dr("BankaKod")
                 Else
                     lblBankaOldOdmImg.Text = "X"
                     cbBankaKodOdm.SelectedIndex = -1
@@ -333,7 +333,7 @@ Public Class frmBankaSubeDuzelt
                 lblSubeOldOdm.Text = dr("SubeAd").ToString
                 If dr("SilindiSube").ToString = "0" Then
                     lblSubeOldOdmImg.Text = ""
-                    cbSubeAdOdm.SelectedValue = dr("SubeKod").ToString
+                    cbSubeAdOdm.SelectedValue = dr("SubeKod")
                 Else
                     lblSubeOldOdmImg.Text = "X"
                     cbSubeAdOdm.SelectedIndex = -1
@@ -669,7 +669,7 @@ Public Class frmBankaSubeDuzelt
             txtSubeKod.Text = subeKod
             txtSubeKod.SelectionStart = txtSrc
         Else
-            cbSubeAd.SelectedValue = sbKod
+            cbSubeAd.SelectedValue = CInt(sbKod)
         End If
         fLoad = False
     End Sub
@@ -943,7 +943,7 @@ Public Class frmBankaSubeDuzelt
             txtSubeKodOdm.Text = subeKod
             txtSubeKodOdm.SelectionStart = txtSrc
         Else
-            cbSubeAdOdm.SelectedValue = sbKod
+            cbSubeAdOdm.SelectedValue = CInt(sbKod)
         End If
         fLoad = False
     End Sub

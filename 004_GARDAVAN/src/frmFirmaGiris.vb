@@ -1086,7 +1086,7 @@ Public Class frmFirmaGiris
             txtSubeKod.Text = pSK
             txtSubeKod.SelectionStart = pSI
         Else
-            cbSubeAd.SelectedValue = subeKodKontrol(txtSubeKod.Text)
+            cbSubeAd.SelectedValue = CInt(subeKodKontrol(txtSubeKod.Text))
         End If
 
     End Sub

@@ -77,6 +77,7 @@ Partial Public Class frmGonder
                                 & "Lütfen Sistem yöneticinizle irtibata geçiniz.", _
                                 "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 System.Threading.Thread.CurrentThread.CurrentCulture = cultuser
+                dbReader.Close()
                 Exit Sub
             End If
 

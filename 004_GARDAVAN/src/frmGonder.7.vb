@@ -116,6 +116,7 @@ Partial Public Class frmGonder
                 MessageBoxButtons.OK,
                 MessageBoxIcon.Error)
                 Thread.CurrentThread.CurrentCulture = oldCi
+                dr.Close()
                 Exit Sub
             End If
             ' The copy is opened, never the template, so ExcelTalimatTemp2.xls stays unchanged

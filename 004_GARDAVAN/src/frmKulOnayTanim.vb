@@ -465,6 +465,7 @@ Public Class frmKulOnayTanim
             End If
 
             If cbFirma.Items.Count > 0 Then cbFirma.SelectedValue = AFirmaRef
+            fLoad = True
 
             ' Onay Seviyeleri Hazırlanıyor
             OnaySeviyeHazirla(AFirmaRef)

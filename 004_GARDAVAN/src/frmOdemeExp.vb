@@ -19,7 +19,7 @@ Public Class frmOdemeExp
 
     Private Sub frmOdemeExp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-
+            fOdm_Exp = Me
 
             ' The default range runs from ten days back to three days ahead. Both pickers start
             ' unchecked, so until the user ticks one the export is by payment number.
@@ -32,6 +32,10 @@ Public Class frmOdemeExp
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : frmOdemeExp_Load()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Error)
         End Try
+    End Sub
+
+    Private Sub frmOdemeExp_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        fOdm_Exp = Nothing
     End Sub
 
     Private Sub btnCikis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCikis.Click

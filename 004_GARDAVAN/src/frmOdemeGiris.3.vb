@@ -243,7 +243,7 @@ Partial Public Class frmOdemeGiris
 
                 cmd.CommandText = sorgu
                 cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("@Unvan", pUnvan & "%")
+                cmd.Parameters.AddWithValue("@Unvan", "%" & pUnvan & "%")
                 dr = cmd.ExecuteReader
                 Do While dr.Read
                     txtSaticiCode.Text = CStr(dr("SaticiCode"))

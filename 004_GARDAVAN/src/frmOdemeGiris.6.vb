@@ -298,12 +298,12 @@ Partial Public Class frmOdemeGiris
               lvOdemeDetay.Items(i).Remove()
               i -= 1
             Else
-              ' Columns 10 to 13 mirror Silindi, SilindiAd2, OnayDurumAd and the approval step
+              ' Columns 12 to 15 mirror Silindi, SilindiAd2, OnayDurumAd and the approval step
               ' text. They must stay in step with the dataset fields set above.
-              lvOdemeDetay.Items(i).SubItems(10).Text = 1
-              lvOdemeDetay.Items(i).SubItems(11).Text = silindiAd2Ver(1)
-              lvOdemeDetay.Items(i).SubItems(12).Text = onayDurumAdVer(1)
-              lvOdemeDetay.Items(i).SubItems(13).Text = "1. Onay Bekliyor"
+              lvOdemeDetay.Items(i).SubItems(12).Text = 1
+              lvOdemeDetay.Items(i).SubItems(13).Text = silindiAd2Ver(1)
+              lvOdemeDetay.Items(i).SubItems(14).Text = onayDurumAdVer(1)
+              lvOdemeDetay.Items(i).SubItems(15).Text = "1. Onay Bekliyor"
             End If
           End If
         End If
@@ -376,10 +376,10 @@ Partial Public Class frmOdemeGiris
           Dim iListIndex = Convert.ToInt32(txtUKod.Tag)
           lvOdemeDetay.Items.Item(iListIndex).Remove()
         Else
-          lvOdemeDetay.Items.Item(txtUKod.Tag.ToString).SubItems(10).Text = 1
-          lvOdemeDetay.Items.Item(txtUKod.Tag.ToString).SubItems(11).Text = silindiAd2Ver(1)
-          lvOdemeDetay.Items.Item(txtUKod.Tag.ToString).SubItems(12).Text = onayDurumAdVer(1)
-          lvOdemeDetay.Items.Item(txtUKod.Tag.ToString).SubItems(13).Text = "1. Onay Bekliyor"
+          lvOdemeDetay.Items.Item(CInt(txtUKod.Tag)).SubItems(12).Text = 1
+          lvOdemeDetay.Items.Item(CInt(txtUKod.Tag)).SubItems(13).Text = silindiAd2Ver(1)
+          lvOdemeDetay.Items.Item(CInt(txtUKod.Tag)).SubItems(14).Text = onayDurumAdVer(1)
+          lvOdemeDetay.Items.Item(CInt(txtUKod.Tag)).SubItems(15).Text = "1. Onay Bekliyor"
         End If
       End If
       dv.Dispose()

@@ -620,7 +620,7 @@ Public Class frmOdeme_Delimited
                 Try
                     ' Mid returns text, and comparing it with 46 is numeric, so "00046" matches.
                     If fnc_Leftim(sHesapTx, 2) = "TR" AndAlso Mid(sHesapTx, 5, 5) = 46 Then
-                        lDovizRef = dovizKodagoreRefVer(Mid(sHesapTx, 15, 3))
+                        lDovizRef = dovizKodagoreRefVer(n2l(Mid(sHesapTx, 15, 3)))
                     Else
                         lDovizRef = dovizKodVer(.Rows(ix).Item("DovizRef").ToString)
                         If lDovizRef = -1 Then lDovizRef = dovizKodVer_Int(.Rows(ix).Item("DovizRef").ToString)
@@ -936,8 +936,8 @@ Public Class frmOdeme_Delimited
                             sKolonVal = sKolonVal & " '',"
                         End Try
 
-                        sKolonVal = sKolonVal & " '99',"
-                        sKolonVal = sKolonVal & " '', '', '', '', '', 0, '', '', 0, ''"
+                        sKolonVal = sKolonVal & " '', '99',"
+                        sKolonVal = sKolonVal & " '', '', '', '', 0, '', '', 0, ''"
                         sKolonVal = sKolonVal & ", '" & Now.ToString & "', " & AKulRef
 
                         ' kRes is reused here for the approval level. The skip decision for this

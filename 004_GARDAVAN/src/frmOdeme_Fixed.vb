@@ -644,13 +644,12 @@ PasGec1:
                     Catch ex As Exception
                         strAP = strAP & " '',"
                     End Try
-                    strAP = strAP & " '99',"
                     Try
                         strAP = strAP & " '" & sqlMetin(.Rows(j)("VergiNo")) & "',"
                     Catch ex As Exception
                         strAP = strAP & " '',"
                     End Try
-                    strAP = strAP & " '', '', '', '', '', 0, '', '', 0, ''"
+                    strAP = strAP & " '', '99', '', '', '', '', 0, '', '', 0, ''"
 
                     strAP = strAP & ", '" & Now.ToString & "', " & AKulRef
                     itil = OnayYetki.onayKuralBak(AFirmaRef, OnayTipi.SaticiKayit, 1, 0.0)

@@ -373,8 +373,9 @@ Public Class frmOnayKural
 
             If cbFirma.Items.Count > 0 Then
                 ' Setting the value fires cbFirma_SelectedValueChanged, which already reloads
-                ' everything once.
+                ' everything once and ends with fLoad False, so fLoad is set again for the fills below.
                 cbFirma.SelectedValue = AFirmaRef
+                fLoad = True
                 tvOnayMatrixDoldur(cbFirma.SelectedValue, rbOdeme.Checked)
                 lvOnayKuralDoldur(cbFirma.SelectedValue)
             End If

@@ -551,7 +551,6 @@ L1:
                 ' file.
                 fAna.pCikisOk = True
                 fAna.Close()
-                fAna.Dispose()
             Else
                 MessageBox.Show("Değişiklikleriniz kaydedildi", "WELVETO İLETİ - BİLGİ", MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)

@@ -46,8 +46,8 @@ Public Class frmSatici_Delimited
         cbSablon.DataSource = ds.Tables("Sablon")
         If cbSablon.Items.Count > 0 Then
             cbSablon.SelectedIndex = 0
+            ayirac = CType(cbSablon.SelectedItem, DataRowView).Row.Item(4).ToString
         End If
-        ayirac = CType(cbSablon.SelectedItem, DataRowView).Row.Item(4).ToString
         If ayirac.Trim = "" Then ayirac = ";"
         If ayirac = vbTab Then
             rbTab.Checked = True
@@ -816,7 +816,7 @@ Public Class frmSatici_Delimited
                 End If
 
                 '----- SATICI HESABI AKTAR
-                If Not hataHsp Then
+                If Not hataHsp And SaticiRef > 0 Then
                     sSQL_2 = "" : sSQL_1_Log = "" : ats_onay = 0
                     SaticiHspRef = SonnumVer("SaticiHesap")
 

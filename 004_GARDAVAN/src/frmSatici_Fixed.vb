@@ -817,7 +817,7 @@ Public Class frmSatici_Fixed
 
                 End If
 
-                If Not bHspVarmi Then
+                If Not bHspVarmi And lngStcRef > 0 Then
                     metin = "" : metinLog = ""
                     nOpr = 0
 
