@@ -1,4 +1,4 @@
-' Stand-in for the Crystal Reports report control (an ActiveX host), which can't be had here.
+' Stand-in for the report control AxCrystalReport (outside code), which can't be had here.
 ' No report is rendered: setting Action = 1 opens a plain window titled WindowTitle that lists
 ' the report file and the formulas given. Only the members the program calls.
 Imports System.ComponentModel

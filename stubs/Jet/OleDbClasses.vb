@@ -2,7 +2,6 @@
 ' These classes keep the OleDb names and the members the program calls, and hand the work to SQLite
 ' through Mono.Data.Sqlite: the file named by "Data Source=" is opened as a SQLite database, and the
 ' Jet SQL of each command is translated at the command (see OleDbJetSql.vb).
-Imports System.Data
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -132,11 +131,6 @@ Namespace Global.System.Data.OleDb
             Me.New()
             CommandText = cmdText
             Me.Connection = connection
-        End Sub
-
-        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
-            Me.New(cmdText, connection)
-            Me.Transaction = transaction
         End Sub
 
         Friend Sub New(ByVal made As SqliteCommand, ByVal connection As OleDbConnection)

@@ -4,7 +4,6 @@
 ' Dates are kept as text 'yyyy-MM-dd HH:mm:ss' (Mono.Data.Sqlite reads DATETIME columns back as
 ' DateTime); Yes/No as 0/1.
 Imports System.Globalization
-Imports System.Linq
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 

@@ -9,7 +9,7 @@ Imports System.IO
 Namespace System.Management
 
     Public Class WqlObjectQuery
-        Public ReadOnly QueryString As String
+        Friend ReadOnly QueryString As String
 
         Public Sub New(ByVal query As String)
             QueryString = query

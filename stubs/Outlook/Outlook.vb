@@ -37,7 +37,7 @@ Namespace Outlook
     End Class
 
     Public Class MAPIFolder
-        Public Property FolderPath As String
+        Friend Property FolderPath As String
 
         Public ReadOnly Property Items As Items
             Get

@@ -25,7 +25,7 @@ Namespace Redemption
     End Class
 
     Public Class RDOFolder
-        Public Property FolderPath As String
+        Friend Property FolderPath As String
 
         Public ReadOnly Property Items As RDOItems
             Get

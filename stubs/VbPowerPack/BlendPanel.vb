@@ -19,9 +19,9 @@ Namespace VbPowerPack
 
     ''' <summary>A blend from a start colour to a finish colour in a direction.</summary>
     Public Class BlendFill
-        Public Property Style As BlendStyle
-        Public Property StartColor As Color
-        Public Property FinishColor As Color
+        Private Style As BlendStyle
+        Private StartColor As Color
+        Private FinishColor As Color
 
         Public Sub New(ByVal style As BlendStyle, ByVal startColor As Color, ByVal finishColor As Color)
             Me.Style = style

@@ -27,9 +27,6 @@ Namespace VbPowerPack
         Public Property RightToLeft As RightToLeft = RightToLeft.No
         Public Property ShowStyle As NotificationShowStyle
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub

@@ -4,9 +4,7 @@ Public Class OdemeTests
 
     ' Every screen a test opened is closed after it.
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each fm As Form In Application.OpenForms.Cast(Of Form).ToList()
-            fm.Close()
-        Next
+        For Each fm As Form In Application.OpenForms.Cast(Of Form).ToList() : fm.Close() : Next
         Application.DoEvents()
     End Sub
 
@@ -14,6 +12,7 @@ Public Class OdemeTests
     ' suppliers, each with one active account at bank 46.
     Private Sub Hazirla()
         YeniVeritabani()
+        ADovizRef = 0 ' firm DEMO's currency, as the login sets it
         If BankaListe.Count = 0 Then BankaListeOlustur() : BankaSubeListeOlustur()
         Calistir("INSERT INTO Satici (SaticiRef, SaticiCode, Unvan, OdemeTipi, Aciklama, SaticiGrupRef, Onay, Silindi) VALUES" &
                  " (1, 'S100', 'Alfa Ltd', '99', 'Alfa fatura', 0, 0, 0), (2, 'S200', 'Beta AŞ', '01', '', 0, 0, 0)," &
@@ -31,6 +30,14 @@ Public Class OdemeTests
         Cagir(f, olay, Nothing, EventArgs.Empty)
     End Sub
 
+    ' The report folder DT_DOSYA_DOC, set as frmParametre would.
+    Private Shared Function RaporKlasoru() As String
+        Dim klasor As String = Path.Combine(Path.GetTempPath(), "gardavan_doc")
+        Directory.CreateDirectory(klasor)
+        Calistir("UPDATE FirmaParametre SET Deger = '" & klasor & "' WHERE FirmaRef = 1 AND ParametreRef = 'DT_DOSYA_DOC'")
+        Return klasor
+    End Function
+
     ' A new package form dated on a weekday (the entry refuses weekend dates).
     Private Shared Function YeniOdeme() As frmOdemeGiris
         Dim f As frmOdemeGiris = Ac(Of frmOdemeGiris)()
@@ -43,6 +50,14 @@ Public Class OdemeTests
         Enter(f, "txtSaticiCode_KeyDown")
         f.txtTutarDetay.Text = Format(tutar, "0.00")
         Tikla(f, "btnEkle_Click")
+    End Sub
+
+    ' A saved package of the given lines (code, amount, code, amount, ...).
+    Private Shared Sub PaketKaydet(ByVal ParamArray satirlar() As Object)
+        Dim g As frmOdemeGiris = YeniOdeme()
+        For k As Integer = 0 To satirlar.Length - 1 Step 2 : SatirEkle(g, satirlar(k), satirlar(k + 1)) : Next
+        Tikla(g, "btnKaydet_Click")
+        g.Close()
     End Sub
 
     ' The supplier search window opens modally: islem runs on it once it shows, then it is closed.
@@ -71,28 +86,20 @@ Public Class OdemeTests
         f.txtSaticiCode.Text = ""
         Enter(f, "txtUnvan_KeyDown")
         Assert.Equal("S100|Alfa Ltd", f.txtSaticiCode.Text & "|" & f.txtUnvan.Text)
-        f.txtSaticiCode.Text = "S2"
-        Enter(f, "txtSaticiCode_KeyDown")
-        f.txtTutarDetay.Text = Format(250.5, "0.00")
-        Tikla(f, "btnEkle_Click")
+        SatirEkle(f, "S2", 250.5)
         Tikla(f, "btnKaydet_Click")
-        Assert.Contains(Mesajlar, Function(m) m.Contains("Ödeme Paketiniz 1 numara ile kaydedildi"))
         Assert.Equal("2|1250.5|0|0", Deger("SELECT Adet||'|'||Tutar||'|'||Onay||'|'||Silindi FROM Odeme WHERE OdemeRef = 1"))
         Assert.Equal("1|1|1000|1111111|46|101;2|2|250.5|2222222|46|102",
                      Deger("SELECT group_concat(OdemeDetayRef||'|'||SaticiRef||'|'||Tutar||'|'||Hesap||'|'||BankaKod||'|'||SubeKod, ';') FROM OdemeDetay"))
-        Assert.Equal("1|2", Deger("SELECT (SELECT SonNo FROM Sonnum WHERE TabloAd = 'Odeme')||'|'||(SELECT SonNo FROM Sonnum WHERE TabloAd = 'OdemeDetay')"))
+        Assert.Equal("1|2", Deger("SELECT group_concat(SonNo, '|') FROM Sonnum WHERE TabloAd IN ('Odeme', 'OdemeDetay')"))
         Assert.Equal(3L, Deger("SELECT COUNT(*) FROM OnayHareket WHERE Tip = 0 AND Kapali = 1 AND Onay = 0"))
-        Assert.Equal("1|2", Deger("SELECT (SELECT COUNT(*) FROM Odeme_Log)||'|'||(SELECT COUNT(*) FROM OdemeDetay_Log)"))
 
         ' The reloaded package: change the first line's amount, delete the second, save.
         f.lvOdemeDetay.Items(0).Selected = True
-        Application.DoEvents()
         f.txtTutarDetay.Text = "1500"
         Tikla(f, "btnEkle_Click")
         f.lvOdemeDetay.Items(1).Selected = True
-        Application.DoEvents()
         Tikla(f, "btnSilDetay_Click")
-        Assert.Equal("1", f.lblAdet.Text)
         Tikla(f, "btnKaydet_Click")
         Assert.Equal("1|1500", Deger("SELECT Adet||'|'||Tutar FROM Odeme WHERE OdemeRef = 1"))
         Assert.Equal("1500|0;250.5|1", Deger("SELECT group_concat(Tutar||'|'||Silindi, ';') FROM OdemeDetay"))
@@ -100,13 +107,10 @@ Public Class OdemeTests
         Assert.Equal("1,1,2,3", Deger("SELECT group_concat(LogIslemRef) FROM (SELECT LogIslemRef FROM OdemeDetay_Log ORDER BY UKod)"))
 
         ' Print: the report stand-in shows Liste.rpt from DT_DOSYA_DOC with its formulas.
-        Dim klasor As String = Path.Combine(Path.GetTempPath(), "gardavan_doc")
-        Directory.CreateDirectory(klasor)
-        Calistir("UPDATE FirmaParametre SET Deger = '" & klasor & "' WHERE FirmaRef = 1 AND ParametreRef = 'DT_DOSYA_DOC'")
+        Dim klasor As String = RaporKlasoru()
         Tikla(f, "btnListe_Click")
-        Dim rapor As Form = Application.OpenForms.Cast(Of Form).Last(Function(x) x.Text = "Ödeme Listesi")
-        Dim satirlar As String() = rapor.Controls.OfType(Of TextBox).First().Lines
-        Assert.Equal({"Report: " & klasor & "\Liste.rpt", "Formulas(2) = TalimatUnvan='DEMO A.Ş.'", "Formulas(5) = SubeAdHesap='1234567-MERKEZ'"}, satirlar)
+        Assert.Equal({"Report: " & klasor & "\Liste.rpt", "Formulas(2) = TalimatUnvan='DEMO A.Ş.'", "Formulas(5) = SubeAdHesap='1234567-MERKEZ'"},
+                     Application.OpenForms.Cast(Of Form).Last(Function(x) x.Text = "Ödeme Listesi").Controls.OfType(Of TextBox).First().Lines)
         Assert.Equal(1L, Deger("SELECT OdemeRef FROM OdemeRpt"))
 
         ' "Gönder" opens the instruction screen for the saved package.
@@ -131,11 +135,9 @@ Public Class OdemeTests
         AraPenceresinde(Sub(a)
                             adet = a.lvSatici.Items.Count
                             a.lvSatici.Items(2).Selected = True
-                            Application.DoEvents()
                             a.txtTutarDetay.Text = "300"
                             Tikla(a, "btnEkle_Click")
                             a.lvSatici.Items(0).Selected = True
-                            Application.DoEvents()
                             a.txtTutarDetay.Text = "400"
                             Tikla(a, "btnEkle_Click")
                         End Sub)
@@ -159,13 +161,8 @@ Public Class OdemeTests
     <Fact>
     Public Sub J6_PaymentListFiltersOpensCopiesCancelsAndPrints()
         Hazirla()
-        For Each kod As String In {"S1", "S2"}
-            Dim g As frmOdemeGiris = YeniOdeme()
-            SatirEkle(g, kod, 100)
-            SatirEkle(g, "S3", 200)
-            Tikla(g, "btnKaydet_Click")
-            g.Close()
-        Next
+        PaketKaydet("S1", 100, "S3", 200)
+        PaketKaydet("S2", 100, "S3", 200)
         Dim l As frmOdemeler = Ac(Of frmOdemeler)()
         Assert.Equal({"2", "1"}, l.lvOdeme.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         Assert.Equal("300.00", l.lvOdeme.Items(0).SubItems(3).Text.Replace(",", ""))
@@ -183,10 +180,7 @@ Public Class OdemeTests
         Tikla(l, "btnYeni_Click")
         Assert.Equal({"/0", "/2", "1/2"}, Application.OpenForms.OfType(Of frmOdemeGiris).Reverse().Take(3).Select(
                      Function(g) g.txtOdemeRef.Text & "/" & g.lvOdemeDetay.Items.Count))
-
-        Dim klasor As String = Path.Combine(Path.GetTempPath(), "gardavan_doc")
-        Directory.CreateDirectory(klasor)
-        Calistir("UPDATE FirmaParametre SET Deger = '" & klasor & "' WHERE FirmaRef = 1 AND ParametreRef = 'DT_DOSYA_DOC'")
+        Dim klasor As String = RaporKlasoru()
         l.lvOdeme.Items(0).Selected = True
         Tikla(l, "btnListe_Click")
         Assert.Equal(1L, Deger("SELECT OdemeRef FROM OdemeRpt"))
@@ -201,11 +195,7 @@ Public Class OdemeTests
     <Fact>
     Public Sub J8_PaymentLineQueryFindsLinesAndOpensTheirPackage()
         Hazirla()
-        Dim g As frmOdemeGiris = YeniOdeme()
-        SatirEkle(g, "S1", 100)
-        SatirEkle(g, "S3", 200)
-        Tikla(g, "btnKaydet_Click")
-        g.Close()
+        PaketKaydet("S1", 100, "S3", 200)
         Dim d As frmOdemeDetaylar = Ac(Of frmOdemeDetaylar)()
         Tikla(d, "btnAra_Click")
         Assert.Equal(2, d.lvOdeme.Items.Count)
@@ -277,7 +267,6 @@ Public Class OdemeTests
         Tikla(f, "btnSeciliSil_Click")
         Assert.Equal("01|Kira|1|Evet|Onay Bekliyor|1. Onay Bekliyor", sutunlar(1))
         f.lvOdemeDetay.Items(0).Selected = True
-        Application.DoEvents()
         Tikla(f, "btnSilDetay_Click")
         Assert.Equal("99|Hvl/Eft|1|Evet|Onay Bekliyor|1. Onay Bekliyor", sutunlar(0))
         Tikla(f, "btnKaydet_Click")

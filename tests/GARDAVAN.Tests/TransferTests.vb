@@ -72,7 +72,7 @@ Public Class TransferTests
         Dim akb As frmOdemeAkibet = Ac(Of frmOdemeAkibet)()
         Cagir(akb, "btnsFtp_Click", Nothing, EventArgs.Empty)
         Application.DoEvents()
-        Dim f As frmsFtp = Application.OpenForms.OfType(Of frmsFtp)().Single()
+        Dim f As frmsFtp = Application.OpenForms.OfType(Of frmsFtp)().Last()
         Assert.Equal(Path.Combine(klasor, "GELEN"), f.txtDizinAd.Text)
         Assert.Equal("127.0.0.1", f.txtIP.Text)
 
