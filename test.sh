@@ -8,7 +8,7 @@ export MONO_IOMAP=all PROCESSOR_ARCHITECTURE="${PROCESSOR_ARCHITECTURE:-AMD64}"
 pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 out=$(mktemp)
 # Settings (SaveSetting) go to a home of the run's own, so no other run shares them.
-HOME=$(mktemp -d) xvfb-run -a mono "$pkgs/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" \
+HOME=$(mktemp -d) timeout 1800 xvfb-run -a mono "$pkgs/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" \
     tests/GARDAVAN.Tests/bin/Debug/GARDAVAN.Tests.dll -noshadow -parallel none "$@" | tee "$out"
 rc=${PIPESTATUS[0]}
 sum=$(grep -E 'Total: [0-9]+' "$out" | tail -1)

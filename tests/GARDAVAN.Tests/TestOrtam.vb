@@ -23,6 +23,11 @@ Public Module TestOrtam
         Globals.cnnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DbYolu & ";Jet OLEDB:Database Password=" & Globals.cSifre
         Globals.AFirmaRef = 1
         Globals.AKulRef = 1
+        ' The rest of the session as frmLogin sets it for DEMO.
+        Globals.AHesapTipRef = 0
+        Globals.AHesap = "1234567"
+        Globals.ADovizRef = 0
+        Globals.ASubeKod = 101
         SaveSetting("GARDAVAN", "Parametre", "db_Adres", DbYolu)
         MesajlariYakala()
         Return DbYolu
