@@ -2161,4 +2161,14 @@ Module Globals
         End Try
     End Sub
 
+    ' Bir ekranın yakaladığı hatayı gösterip uygulama günlüğüne yazar.
+    Public Sub hataGoster(ByVal pForm As Form, ByVal pFonksiyon As String, ByVal ex As Exception)
+        MessageBox.Show("Hata Yeri: " & pForm.Name & Chr(13) _
+                       & "Hata fonksiyonu : " & pFonksiyon & "()" _
+                       & Chr(13) & "Hata oluştu" _
+                       & Chr(13) & ex.ToString, "WELVETO İLETİ - HATA", _
+            MessageBoxButtons.OK, MessageBoxIcon.Error)
+        CysaRo.LogManager.Log(pForm.Name, ex.ToString, CysaRo.LogManager.LogType.Error)
+    End Sub
+
 End Module

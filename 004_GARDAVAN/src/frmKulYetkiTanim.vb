@@ -1,5 +1,4 @@
 Imports System.Data.OleDb
-Imports CysaRo
 
 Public Class frmKulYetkiTanim
 
@@ -156,14 +155,6 @@ Public Class frmKulYetkiTanim
         dsKY.AcceptChanges()
     End Sub
 
-    Private Sub hataGoster(ByVal pFonksiyon As String, ByVal ex As Exception)
-        MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & _
-                        "Hata fonksiyonu : " & pFonksiyon & "()" & vbCr & _
-                        "Hata oluştu" & vbCr & ex.ToString, _
-                        "WELVETO İLETİ - HATA", _
-                        MessageBoxButtons.OK, MessageBoxIcon.Error)
-        LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Err)
-    End Sub
 #End Region
 
 #Region "Form  İşlemleri"
@@ -179,7 +170,7 @@ Public Class frmKulYetkiTanim
             AddHandler cbKulRef.SelectedValueChanged, AddressOf cbKulRef_SelectedValueChanged
             AddHandler cbFirma.SelectedValueChanged, AddressOf cbFirma_SelectedValueChanged
         Catch ex As Exception
-            hataGoster("frmKulYetkiTanim_Load", ex)
+            hataGoster(Me, "frmKulYetkiTanim_Load", ex)
         End Try
     End Sub
 
@@ -192,7 +183,7 @@ Public Class frmKulYetkiTanim
             dsKY_Yarat()
             agaclariDoldur()
         Catch ex As Exception
-            hataGoster("cbKulRef_SelectedValueChanged", ex)
+            hataGoster(Me, "cbKulRef_SelectedValueChanged", ex)
         End Try
     End Sub
 
@@ -200,7 +191,7 @@ Public Class frmKulYetkiTanim
         Try
             agaclariDoldur()
         Catch ex As Exception
-            hataGoster("cbFirma_SelectedValueChanged", ex)
+            hataGoster(Me, "cbFirma_SelectedValueChanged", ex)
         End Try
     End Sub
 
@@ -242,7 +233,7 @@ Public Class frmKulYetkiTanim
         Try
             yetkiIsaretle(tvYetkiMatrix, 1)
         Catch ex As Exception
-            hataGoster("btnEkle_Click", ex)
+            hataGoster(Me, "btnEkle_Click", ex)
         End Try
     End Sub
 
@@ -250,7 +241,7 @@ Public Class frmKulYetkiTanim
         Try
             yetkiIsaretle(tvKulYetki, 0)
         Catch ex As Exception
-            hataGoster("btnCikar_Click", ex)
+            hataGoster(Me, "btnCikar_Click", ex)
         End Try
     End Sub
 #End Region
@@ -264,7 +255,7 @@ Public Class frmKulYetkiTanim
             yetkiKaydet()
             MessageBox.Show("İşlem başarıyla sonuçlandı!", "WELVETO İLETİ - BİLGİ", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Catch ex As Exception
-            hataGoster("btnKaydet_Click", ex)
+            hataGoster(Me, "btnKaydet_Click", ex)
         End Try
     End Sub
 #End Region

@@ -1,5 +1,3 @@
-Imports CysaRo
-
 Public Class frmSablon
     Dim pSablonRef As Integer = 0 '- 0 ise yeni şablon kaydedilecek demek.
     Dim ayirac As String = ";"
@@ -256,14 +254,6 @@ Public Class frmSablon
         cbSablonRef_Doldur()
     End Sub
 
-    Private Sub hataGoster(ByVal pFonksiyon As String, ByVal ex As Exception)
-        MessageBox.Show("Hata Yeri: " & Me.Name & Chr(13) _
-                       & "Hata fonksiyonu : " & pFonksiyon & "()" _
-                       & Chr(13) & "Hata oluştu" _
-                       & Chr(13) & ex.ToString, "WELVETO İLETİ - HATA", _
-            MessageBoxButtons.OK, MessageBoxIcon.Error)
-        LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Error)
-    End Sub
 
     Private Sub frmSablon_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -274,7 +264,7 @@ Public Class frmSablon
             fLoad = False
             yerTipDegisti()
         Catch ex As Exception
-            hataGoster("frmSablon_Load", ex)
+            hataGoster(Me, "frmSablon_Load", ex)
         End Try
     End Sub
 
@@ -287,7 +277,7 @@ Public Class frmSablon
         Try
             yerTipDegisti()
         Catch ex As Exception
-            hataGoster("cbSablonYeri_SelectedIndexChanged", ex)
+            hataGoster(Me, "cbSablonYeri_SelectedIndexChanged", ex)
         End Try
     End Sub
 
@@ -297,7 +287,7 @@ Public Class frmSablon
         Try
             sablonYukle()
         Catch ex As Exception
-            hataGoster("cbSablonRef_SelectedIndexChanged", ex)
+            hataGoster(Me, "cbSablonRef_SelectedIndexChanged", ex)
         End Try
     End Sub
 
@@ -320,7 +310,7 @@ Public Class frmSablon
             txtBaslangic.Text = CStr(n2i(txtBaslangic.Text) + n2i(txtUzunluk.Text))
             cbKolonAdi_Doldur()
         Catch ex As Exception
-            hataGoster("btnEkle_Click", ex)
+            hataGoster(Me, "btnEkle_Click", ex)
         End Try
     End Sub
 
@@ -330,7 +320,7 @@ Public Class frmSablon
             lvSablon.Items.Remove(lvSablon.SelectedItems(0))
             cbKolonAdi_Doldur()
         Catch ex As Exception
-            hataGoster("btnCikar_Click", ex)
+            hataGoster(Me, "btnCikar_Click", ex)
         End Try
     End Sub
 
@@ -349,7 +339,7 @@ Public Class frmSablon
             sablonYeni()
             cbSablonRef.Focus()
         Catch ex As Exception
-            hataGoster("btnYeni_Click", ex)
+            hataGoster(Me, "btnYeni_Click", ex)
         End Try
     End Sub
 
@@ -371,7 +361,7 @@ Public Class frmSablon
             sablonKaydet()
             MessageBox.Show("İşlem başarıyla sonuçlandı!", "WELVETO İLETİ - BİLGİ", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Catch ex As Exception
-            hataGoster("btnKaydet_Click", ex)
+            hataGoster(Me, "btnKaydet_Click", ex)
         End Try
     End Sub
 
@@ -381,7 +371,7 @@ Public Class frmSablon
             If MessageBox.Show("Şablon silinecek" & Chr(13) & "Devam etmek istiyor musunuz?", "WELVETO İLETİ - DİKKAT", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
             sablonSil()
         Catch ex As Exception
-            hataGoster("btnSil_Click", ex)
+            hataGoster(Me, "btnSil_Click", ex)
         End Try
     End Sub
 

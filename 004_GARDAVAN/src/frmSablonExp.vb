@@ -326,14 +326,6 @@ Public Class frmSablonExp
         sablonSec(0)
     End Sub
 
-    Private Sub hataGoster(ByVal pFonksiyon As String, ByVal ex As Exception)
-        MessageBox.Show("Hata Yeri: " & Me.Name & Chr(13) _
-                       & "Hata fonksiyonu : " & pFonksiyon & "()" _
-                       & Chr(13) & "Hata oluştu" _
-                       & Chr(13) & ex.ToString, "WELVETO İLETİ - HATA", _
-            MessageBoxButtons.OK, MessageBoxIcon.Error)
-        LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Error)
-    End Sub
 
     Private Sub frmSablonExp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -377,7 +369,7 @@ Public Class frmSablonExp
         Try
             sablonSec(0)
         Catch ex As Exception
-            hataGoster("cbSablonYeri_SelectedIndexChanged", ex)
+            hataGoster(Me, "cbSablonYeri_SelectedIndexChanged", ex)
         End Try
     End Sub
 
@@ -388,7 +380,7 @@ Public Class frmSablonExp
             pSablonExpRef = CInt(cbSablonRef.SelectedValue)
             sablonYukle()
         Catch ex As Exception
-            hataGoster("cbSablonRef_SelectedIndexChanged", ex)
+            hataGoster(Me, "cbSablonRef_SelectedIndexChanged", ex)
         End Try
     End Sub
 
@@ -432,7 +424,7 @@ Public Class frmSablonExp
             lvSablon_Doldur()
             cbKolonAdi_Doldur()
         Catch ex As Exception
-            hataGoster("btnEkle_Click", ex)
+            hataGoster(Me, "btnEkle_Click", ex)
         End Try
     End Sub
 
@@ -449,7 +441,7 @@ Public Class frmSablonExp
             lvSablon_Doldur()
             cbKolonAdi_Doldur()
         Catch ex As Exception
-            hataGoster("btnCikar_Click", ex)
+            hataGoster(Me, "btnCikar_Click", ex)
         End Try
     End Sub
 
@@ -475,7 +467,7 @@ Public Class frmSablonExp
             txtKolonAdi.Text = ""
             lvSablon_Doldur()
         Catch ex As Exception
-            hataGoster("btnYeniKolon_Click", ex)
+            hataGoster(Me, "btnYeniKolon_Click", ex)
         End Try
     End Sub
 
@@ -489,7 +481,7 @@ Public Class frmSablonExp
             sablonYukle()
             cbSablonRef.Focus()
         Catch ex As Exception
-            hataGoster("btnYeni_Click", ex)
+            hataGoster(Me, "btnYeni_Click", ex)
         End Try
     End Sub
 
@@ -511,7 +503,7 @@ Public Class frmSablonExp
             sablonKaydet()
             MessageBox.Show("İşlem başarıyla sonuçlandı!", "WELVETO İLETİ - BİLGİ", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Catch ex As Exception
-            hataGoster("btnKaydet_Click", ex)
+            hataGoster(Me, "btnKaydet_Click", ex)
         End Try
     End Sub
 
@@ -521,7 +513,7 @@ Public Class frmSablonExp
             If MessageBox.Show("Şablon silinecek" & Chr(13) & "Devam etmek istiyor musunuz?", "WELVETO İLETİ - DİKKAT", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
             sablonSil()
         Catch ex As Exception
-            hataGoster("btnSil_Click", ex)
+            hataGoster(Me, "btnSil_Click", ex)
         End Try
     End Sub
 

@@ -413,23 +413,7 @@ Partial Public Class frmSaticiGiris
         txtHesapNo.Enabled = Not rbIbanNo.Checked
     End Sub
 
-    Private Sub txtHesapNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHesapNo.KeyPress
-        If Not rakamsay(Asc(e.KeyChar)) Then
-            e.Handled = True
-        Else
-            e.Handled = False
-        End If
-    End Sub
-
-    Private Sub txtTCKimlikNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTCKimlikNo.KeyPress
-        If Not rakamsay(Asc(e.KeyChar)) Then
-            e.Handled = True
-        Else
-            e.Handled = False
-        End If
-    End Sub
-
-    Private Sub txtVergiNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtVergiNo.KeyPress
+    Private Sub txtHesapNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHesapNo.KeyPress, txtTCKimlikNo.KeyPress, txtVergiNo.KeyPress
         If Not rakamsay(Asc(e.KeyChar)) Then
             e.Handled = True
         Else
