@@ -42,7 +42,7 @@ Public Class LogManager
         Else
             SBVersion.Append("32 Bit ")
         End If
-        SBVersion.Append("Installed at " & SystemInfoClass.GetOperationSystemInstallDate().ToString("dd.MM.yyyy hh:mm:ss"))
+        SBVersion.Append("Installed at " & SystemInfoClass.GetOperationSystemInstallDate().ToString("dd.MM.yyyy HH:mm:ss"))
         SBVersion.Append(Environment.NewLine.ToString())
         SW.WriteLine(SBVersion)
         ' Closing the writer flushes the header and also closes the FileStream passed in, so
@@ -94,7 +94,7 @@ Public Class LogManager
             End If
             ' True opens in append mode, so earlier entries and the header stay.
             SW = New StreamWriter(LogFileFullName, True)
-            sb.Append(DateTime.Now.ToString("[dd:MM:yyyy hh:mm:ss] "))
+            sb.Append(DateTime.Now.ToString("[dd:MM:yyyy HH:mm:ss] "))
             sb.Append("[" & LogTypes.ToString() & "]")
             sb.Append("[LogMessage : " & ClassName & " " & Message & "]")
             SW.WriteLine(sb.ToString())

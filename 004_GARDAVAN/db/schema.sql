@@ -5,7 +5,7 @@
 
 -- lookup tables
 CREATE TABLE OnayDurumlari (OnayDurumRef INT PRIMARY KEY, OnayDurumAd TEXT COLLATE NOCASE);
-INSERT INTO OnayDurumlari VALUES (0, 'Onaylı'), (1, 'Onay Bekliyor'), (2, 'Reddedildi'), (3, 'Onaylandı');
+INSERT INTO OnayDurumlari VALUES (0, ''), (1, 'Onay Bekliyor'), (2, 'Reddedildi'), (3, 'Onaylandı');
 
 CREATE TABLE SilindiDurumlari (SilindiRef INT PRIMARY KEY, SilindiAd TEXT COLLATE NOCASE, Aciklama TEXT COLLATE NOCASE);
 INSERT INTO SilindiDurumlari VALUES (0, 'Hayır', 'Aktif'), (1, 'Evet', 'Silindi');
@@ -118,7 +118,7 @@ CREATE TABLE OnayHareket (FirmaRef INT, OnayAlanRef INT, OnayIslemRef INT, Kayit
 
 -- suppliers
 CREATE TABLE SaticiGrup (SaticiGrupRef INT PRIMARY KEY, SaticiGrupAd TEXT COLLATE NOCASE, Silindi INT DEFAULT 0);
-INSERT INTO SaticiGrup VALUES (0, '', 1);
+INSERT INTO SaticiGrup VALUES (0, '', 0);
 
 CREATE TABLE Satici (SaticiRef INT, SaticiCode TEXT COLLATE NOCASE, Unvan TEXT COLLATE NOCASE, TCKimlikNo TEXT COLLATE NOCASE,
  VergiNo TEXT COLLATE NOCASE, VergiDairesi TEXT COLLATE NOCASE, OdemeTipi TEXT COLLATE NOCASE, Tel TEXT COLLATE NOCASE, Fax TEXT COLLATE NOCASE,

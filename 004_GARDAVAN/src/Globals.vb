@@ -2140,6 +2140,7 @@ Module Globals
         Try
             Dim sql As String
             sql = "SELECT FirmaRef,DovizRef FROM Firma"
+            FirmaListe.Clear()
 
             cnnWelveto.ConnectionString = cnnStr
             cnnWelveto.Open()

@@ -144,6 +144,7 @@ Public Class frmFTP2Welveto
     ''' </summary>
     Private Sub OnSendFile(ByVal sender As Object, ByVal e As PutFileargs)
         txtLog.AppendText(vbCrLf & "* Send State=" + e.Data.ToString)
+        If e.Data Then logOlustur()
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
     End Sub

@@ -455,6 +455,7 @@ Public Class frmFirmaGiris
             If fLog Then
                 logX.logYukle()
             End If
+            FirmaListeOlustur()
 
             If AFirmaRef = n2i(txtFirmaRef.Text) Then
                 fAna.acilis()

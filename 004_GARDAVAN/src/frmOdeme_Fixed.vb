@@ -284,7 +284,7 @@ Public Class frmOdeme_Fixed
                     .Rows(i)("SaticiCode") = saticiCodeVer_Imp(aSatRef)
                     .Rows(i)("Unvan") = saticiUnvanVer_Imp(aSatRef)
                 Else
-                    If .Rows(i)("SaticiCode") = "" Or .Rows(i)("Unvan") = "" Then
+                    If .Rows(i)("SaticiCode") = "" OrElse IsDBNull(.Rows(i)("Unvan")) OrElse .Rows(i)("Unvan") = "" Then
                         aBskFlag = True
                     End If
                     .Rows(i)("SaticiRef") = 0

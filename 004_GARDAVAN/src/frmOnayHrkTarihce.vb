@@ -526,7 +526,7 @@ Public Class frmOnayHrkTarihce
             AxCrystalReport1.Formulas(0) = "1TalimatUnvan='" & talimatAdVer(AFirmaRef) & "'"
 
             ' Firma
-            If cbFirma.SelectedIndex > 0 Then
+            If cbFirma.SelectedIndex >= 0 Then
                 AxCrystalReport1.Formulas(1) = "2Firma='" & cbFirma.Text.ToString & "'"
             Else
                 AxCrystalReport1.Formulas(1) = "2Firma='<Hepsi>'"

@@ -332,6 +332,8 @@ Partial Public Class frmSaticiGiris
     ''' Hesap seçimi kaldırılıyor; hesapEkle seçim yokken yeni hesap ekliyor.
     ''' </summary>
     Private Sub btnTemizle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTemizle.Click
+        ' temizleHesap'taki cbSubeAd gibi iki kez: bağlı liste ilk -1'de 0'a düşüyor.
+        cbHesaplar.SelectedIndex = -1
         cbHesaplar.SelectedIndex = -1
         temizleHesap()
     End Sub

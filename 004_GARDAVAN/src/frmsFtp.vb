@@ -454,6 +454,7 @@ Public Class frmsFtp
 
             ' The file is uploaded into whatever remote directory is current at that moment.
             objFtp.PutFile(txtDosyaAd.Text, objFtp.GetCurrentDirectory & "/" & strFileName)
+            logOlustur()
 
             ' Relists in the same mode used right after connecting.
             Call lvFtp_Doldur(2)

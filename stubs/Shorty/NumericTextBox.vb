@@ -53,27 +53,58 @@ Namespace Shorty.Windows.Forms
             MyBase.OnLeave(e)
         End Sub
 
+        ' While focused the text keeps NumericScaleOnFocus decimals: digits typed in the whole part
+        ' go in there (a selection reaching the decimals sets them to zeros), the separator key moves
+        ' the caret to the decimals, and digits typed there overwrite them one by one.
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             If e.Handled OrElse Char.IsControl(e.KeyChar) Then Return
             Dim sep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            ' The text as it would be with the selection replaced by the typed key.
-            Dim rest As String = Text.Remove(SelectionStart, SelectionLength)
             Dim at As Integer = SelectionStart
-            If Char.IsDigit(e.KeyChar) Then
-                Dim digits As Integer = 0
-                For Each c As Char In rest
-                    If Char.IsDigit(c) Then digits += 1
-                Next
-                Dim sepAt As Integer = rest.IndexOf(sep)
-                Dim tooManyDecimals As Boolean = sepAt >= 0 AndAlso at > sepAt AndAlso rest.Length - sepAt - sep.Length >= NumericScaleOnFocus
-                e.Handled = digits >= NumericPrecision OrElse tooManyDecimals OrElse (rest.StartsWith("-") AndAlso at = 0)
-            ElseIf e.KeyChar.ToString = sep Then
-                e.Handled = NumericScaleOnFocus <= 0 OrElse rest.Contains(sep) OrElse (rest.StartsWith("-") AndAlso at = 0)
-            ElseIf e.KeyChar = "-"c Then
-                e.Handled = Not AllowNegative OrElse at <> 0 OrElse rest.StartsWith("-")
+            Dim selEnd As Integer = at + SelectionLength
+            If e.KeyChar = "-"c Then
+                e.Handled = Not AllowNegative OrElse at <> 0 OrElse Text.Remove(at, SelectionLength).StartsWith("-")
+                Return
+            End If
+            e.Handled = True
+            If Not Char.IsDigit(e.KeyChar) AndAlso (e.KeyChar.ToString <> sep OrElse NumericScaleOnFocus <= 0) Then Return
+            If NumericScaleOnFocus <= 0 Then
+                ' Whole numbers: the digit goes in as typed, within the precision.
+                Dim rest As String = Text.Remove(at, SelectionLength)
+                e.Handled = rest.Count(Function(c) Char.IsDigit(c)) >= NumericPrecision OrElse (rest.StartsWith("-") AndAlso at = 0)
+                Return
+            End If
+            Dim sepAt As Integer = Text.IndexOf(sep)
+            Dim whole As String = If(sepAt < 0, Text, Text.Substring(0, sepAt))
+            Dim decimals As String = If(sepAt < 0, "", Text.Substring(sepAt + sep.Length))
+            decimals = decimals.PadRight(NumericScaleOnFocus, "0"c).Substring(0, NumericScaleOnFocus)
+            If sepAt < 0 Then sepAt = whole.Length
+            Dim sign As String = If(whole.StartsWith("-"), "-", "")
+            Dim digits As String = whole.Substring(sign.Length)
+            If e.KeyChar.ToString = sep Then
+                If digits = "" Then digits = "0"
+                Text = sign & digits & sep & decimals
+                SelectionStart = sign.Length + digits.Length + sep.Length
+            ElseIf at <= sepAt Then
+                Dim i As Integer = at - sign.Length
+                If i < 0 Then Return
+                Dim j As Integer = Math.Min(selEnd, whole.Length) - sign.Length
+                If selEnd > sepAt Then decimals = New String("0"c, NumericScaleOnFocus)
+                ' A zero whole part is replaced by the digits typed.
+                If digits = "0" Then i = 0 : j = 1
+                digits = digits.Substring(0, i) & e.KeyChar & digits.Substring(j)
+                i += 1
+                Do While digits.Length > 1 AndAlso digits(0) = "0"c
+                    digits = digits.Substring(1) : i = Math.Max(i - 1, 0)
+                Loop
+                If digits.Length + NumericScaleOnFocus > NumericPrecision Then Return
+                Text = sign & digits & sep & decimals
+                SelectionStart = sign.Length + i
             Else
-                e.Handled = True
+                Dim p As Integer = at - sepAt - sep.Length
+                If p >= NumericScaleOnFocus Then Return
+                Text = whole & sep & decimals.Substring(0, p) & e.KeyChar & decimals.Substring(p + 1)
+                SelectionStart = at + 1
             End If
         End Sub
     End Class

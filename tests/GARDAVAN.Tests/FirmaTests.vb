@@ -72,6 +72,23 @@ Public Class FirmaTests
         Assert.Equal(2, liste.lvFirmaListe.Items.Count)
         HataYok()
         liste.Close()
+
+        ' Firm 2 (saved above, currency 1) chosen as "Firma Seç" sets it: a payment in it has its currency.
+        If BankaListe.Count = 0 Then BankaListeOlustur() : BankaSubeListeOlustur()
+        Calistir("INSERT INTO Satici (SaticiRef, SaticiCode, Unvan, OdemeTipi, SaticiGrupRef, Onay, Silindi) VALUES (1, 'S1', 'ALFA', '99', 0, 0, 0)")
+        Calistir("INSERT INTO SaticiHesap (SaticiHspRef, SaticiRef, BankaKod, SubeKod, HesapTip, HesapNo, Hesap, DovizRef, Onay, Silindi) VALUES (1, 1, 46, 101, 0, '1111111', '1111111', 1, 0, 0)")
+        Calistir("INSERT INTO FirmaParametre VALUES (2, 'DT_SATIR_ACIKLAMA_EFT', '0')") ' as Parametreler saves it
+        AFirmaRef = 2 : ADovizRef = 1
+        Dim o As frmOdemeGiris = Ac(Of frmOdemeGiris)()
+        o.dtOdemeTarih.Value = New Date(2026, 12, 14)
+        o.txtSaticiCode.Text = "S1"
+        Cagir(o, "txtSaticiCode_KeyDown", Nothing, New KeyEventArgs(Keys.Enter))
+        o.txtTutarDetay.Text = "100"
+        Cagir(o, "btnEkle_Click", Nothing, EventArgs.Empty)
+        Cagir(o, "btnKaydet_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("2|1|100", Deger("SELECT FirmaRef || '|' || DovizRef || '|' || Tutar FROM Odeme"))
+        o.Close()
+        AFirmaRef = 1 : ADovizRef = 0
     End Sub
 
     ' Saving the firm in use re-prepares its approval levels (OnaySeviye), caps its rules at the new

@@ -9,7 +9,6 @@ Public Class GonderTests
     ' firm's folders point at temp folders holding the Excel templates.
     Private Sub Hazirla()
         YeniVeritabani()
-        Globals.FirmaListe.Clear()
         Globals.FirmaListeOlustur()
         Dim kok As String = Path.Combine(Path.GetTempPath(), "gonder_" & Guid.NewGuid().ToString("N"))
         giden = Path.Combine(kok, "GIDEN") : doc = Path.Combine(kok, "DOC")
@@ -161,8 +160,21 @@ Public Class GonderTests
         Cagir(f, "lblDosyaFTP_LinkClicked", Nothing, Nothing)
         Cagir(f, "lblDosyasFtp_LinkClicked", Nothing, Nothing)
         Application.DoEvents()
-        Assert.Equal(dosya, Application.OpenForms.OfType(Of frmFTP2Welveto)().Last().txtDosyaAd.Text)
-        Assert.Equal(dosya, Application.OpenForms.OfType(Of frmsFtp)().Last().txtDosyaAd.Text)
+        Dim ftpF As Form = Application.OpenForms.OfType(Of frmFTP2Welveto)().Last()
+        Dim sftpF As Form = Application.OpenForms.OfType(Of frmsFtp)().Last()
+        Assert.Equal(dosya, CType(ftpF, frmFTP2Welveto).txtDosyaAd.Text)
+        Assert.Equal(dosya, CType(sftpF, frmsFtp).txtDosyaAd.Text)
+        ' Sent by each to the local servers (.ci/servers.sh): each send is logged (type 6), and the
+        ' next send warns of the two.
+        For Each t As Form In {ftpF, sftpF}
+            Cagir(t, "btnBaglan_Click", Nothing, EventArgs.Empty)
+            Cagir(t, "btnDosyaGonder_Click", Nothing, EventArgs.Empty)
+        Next
+        Assert.Equal(2L, Deger("SELECT COUNT(*) FROM Odeme_Log WHERE OdemeRef = 1 AND LogIslemRef = 6 AND DosyaAd = '" & Path.GetFileName(dosya) & "'"))
+        Cevap = DialogResult.No
+        Cagir(f, "lblDosyaFTP_LinkClicked", Nothing, Nothing)
+        Assert.Contains("2 defa FTP ve/veya Mail yolu ile dosya gönderilmiş", Mesajlar.Last())
+        ftpF.Close() : sftpF.Close()
     End Sub
 
     <Fact>

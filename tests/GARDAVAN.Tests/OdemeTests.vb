@@ -48,8 +48,17 @@ Public Class OdemeTests
     Private Shared Sub SatirEkle(ByVal f As frmOdemeGiris, ByVal kod As String, ByVal tutar As Double)
         f.txtSaticiCode.Text = kod
         Enter(f, "txtSaticiCode_KeyDown")
-        f.txtTutarDetay.Text = Format(tutar, "0.00")
+        TutarYaz(f.txtTutarDetay, tutar)
         Tikla(f, "btnEkle_Click")
+    End Sub
+
+    ' The amount typed key by key over the selected box (its KeyPress handler runs), e.g. "250.5".
+    Private Shared Sub TutarYaz(ByVal kutu As TextBox, ByVal tutar As Double)
+        kutu.Focus()
+        kutu.SelectAll()
+        For Each c As Char In tutar.ToString("0.##")
+            Cagir(kutu, "OnKeyPress", New KeyPressEventArgs(c))
+        Next
     End Sub
 
     ' A saved package of the given lines (code, amount, code, amount, ...).
@@ -135,10 +144,10 @@ Public Class OdemeTests
         AraPenceresinde(Sub(a)
                             adet = a.lvSatici.Items.Count
                             a.lvSatici.Items(2).Selected = True
-                            a.txtTutarDetay.Text = "300"
+                            TutarYaz(a.txtTutarDetay, 300)
                             Tikla(a, "btnEkle_Click")
                             a.lvSatici.Items(0).Selected = True
-                            a.txtTutarDetay.Text = "400"
+                            TutarYaz(a.txtTutarDetay, 400.5)
                             Tikla(a, "btnEkle_Click")
                         End Sub)
         Tikla(f, "btnEkleHizli_Click")
@@ -155,7 +164,7 @@ Public Class OdemeTests
         Enter(f, "txtSaticiCode_KeyDown")
         Assert.Equal("S200|Beta AŞ|2", f.txtSaticiCode.Text & "|" & f.txtUnvan.Text & "|" & CStr(f.txtSaticiCode.Tag))
         Tikla(f, "btnKaydet_Click")
-        Assert.Equal("3,1|1|700", Deger("SELECT group_concat(SaticiRef) || '|' || OdemeRef || '|' || (SELECT Tutar FROM Odeme) FROM OdemeDetay"))
+        Assert.Equal("3,1|1|700.5", Deger("SELECT group_concat(SaticiRef) || '|' || OdemeRef || '|' || (SELECT Tutar FROM Odeme) FROM OdemeDetay"))
     End Sub
 
     <Fact>

@@ -5,7 +5,7 @@ Public Class OnayTests
     ' Non-administrator users who approve: 2 and 3; a second firm, listed before DEMO.
     Private Sub Onaylayici()
         Calistir("INSERT INTO Kullanicilar (KulRef, KulAd, Sifre, AdSoyad, Silindi, KulGrup) VALUES (2, 'onayci', '', 'Onay Veren', 0, 0), (3, 'sef', '', 'Şef', 0, 0)")
-        Calistir("INSERT INTO Firma (FirmaRef, FirmaAd, DovizRef, OnaySeviyeRef, Silindi, KulRef) VALUES (2, 'ACME', 0, 1, 0, 1)")
+        Calistir("INSERT INTO Firma (FirmaRef, FirmaAd, DovizRef, OnaySeviyeRef, Silindi, KulRef) VALUES (2, 'ZETA', 0, 1, 0, 1)")
     End Sub
 
     ' Ticks operation pIslem of area pAlan in a rights tree, as a user clicks its box.
@@ -111,6 +111,7 @@ Public Class OnayTests
         Calistir("UPDATE FirmaParametre SET Deger = '" & Path.GetTempPath() & "' WHERE FirmaRef = 1 AND ParametreRef = 'DT_DOSYA_DOC'")
         Cagir(t, "btnListe_Click", Nothing, EventArgs.Empty)
         Assert.EndsWith("Onay_Liste_Odeme.rpt", t.AxCrystalReport1.ReportFileName)
+        Assert.Equal("2Firma='DEMO'", t.AxCrystalReport1.Formulas(1))
         Assert.Equal("4OnayDurumu='Reddedildi'", t.AxCrystalReport1.Formulas(3))
         t.Dispose()
         Assert.Empty(Mesajlar.Where(Function(m) m.Contains("Hata")))

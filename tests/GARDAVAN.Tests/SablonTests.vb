@@ -80,6 +80,24 @@ Public Class SablonTests
         Assert.Equal(0L, Deger("SELECT COUNT(*) FROM Satici WHERE SaticiCode = 'Y2'"))
         Assert.Equal(2L, Deger("SELECT COUNT(*) FROM OdemeDetay"))
         f.Close()
+
+        ' A fixed template with no Unvan column: an unknown supplier's row is marked faulty, the rest imported.
+        SablonYap(0, 1, "ODEME SABIT", "SaticiCode", 1, 5, "Hesap", 6, 26, "DovizRef", 32, 3, "Tutar", 35, 10, "OdemeTarih", 45, 10)
+        File.WriteAllLines(dosya, {"S1   " & IbanZiraat & "TL     700.252026-12-17",
+                                   "Z9   " & IbanWelveto & "TL      50.002026-12-17"})
+        Dim d = Ac(Of frmOdeme_Delimited)()
+        d.txtDosya.Text = dosya
+        d.rbFixed.Checked = True
+        Tikla(d, "btnKaydet_Click")
+        Dim x = Application.OpenForms.OfType(Of frmOdeme_Fixed).Single()
+        Assert.Equal("ODEME SABIT", x.cbSablon.Text)
+        Assert.Equal(2, x.lvOdeme.Items.Count)
+        Tikla(x, "btnKaydet_Click")
+        Assert.DoesNotContain(Mesajlar, Function(m) m.Contains("Hata Yeri"))
+        Assert.Equal("1|700.25", Deger("SELECT SaticiRef || '|' || Tutar FROM OdemeDetay WHERE OdemeRef = 2"))
+        Assert.Equal(0L, Deger("SELECT COUNT(*) FROM Satici WHERE SaticiCode = 'Z9'"))
+        x.Close()
+        d.Close()
     End Sub
 
     <Fact>

@@ -48,17 +48,24 @@ Public Class SaticiTests
         f.txtSubeKod.Text = "101"
         f.txtHesapNo.Text = "1234567"
         Tikla(f, "btnEkle_Click")
+        ' "Yeni Hesap" with two accounts listed: the next "Ekle" adds a third.
+        Tikla(f, "btnTemizle_Click")
+        f.rbHesapNo.Checked = True
+        f.txtBankaKod.Text = "46"
+        f.txtSubeKod.Text = "102"
+        f.txtHesapNo.Text = "7654321"
+        Tikla(f, "btnEkle_Click")
         Tikla(f, "btnKaydet_Click")
 
         Dim stcRef = CLng(Deger("SELECT SaticiRef FROM Satici WHERE SaticiCode = 'ACME'"))
         Assert.Equal("ACME TİCARET", Deger("SELECT Unvan FROM Satici WHERE SaticiRef = " & stcRef))
         Assert.Equal("10|0|" & IbanZiraat, Deger("SELECT BankaKod || '|' || SubeKod || '|' || Hesap FROM SaticiHesap WHERE HesapTip = 1 AND SaticiRef = " & stcRef))
-        Assert.Equal("46|101|1234567", Deger("SELECT BankaKod || '|' || SubeKod || '|' || Hesap FROM SaticiHesap WHERE HesapTip = 0 AND SaticiRef = " & stcRef))
-        Assert.Equal(2L, Deger("SELECT COUNT(*) FROM SaticiHesap_Log WHERE LogIslemRef = 1"))
+        Assert.Equal("46|101|1234567;46|102|7654321", Deger("SELECT group_concat(BankaKod || '|' || SubeKod || '|' || Hesap, ';') FROM SaticiHesap WHERE HesapTip = 0 AND SaticiRef = " & stcRef))
+        Assert.Equal(3L, Deger("SELECT COUNT(*) FROM SaticiHesap_Log WHERE LogIslemRef = 1"))
 
         Dim g = GirisAc(stcRef)
         Assert.Equal("ACME", g.txtSaticiCode.Text)
-        Assert.Equal(2, g.cbHesaplar.Items.Count)
+        Assert.Equal(3, g.cbHesaplar.Items.Count)
         g.Close()
     End Sub
 
@@ -104,8 +111,15 @@ Public Class SaticiTests
         Dim klasor = Path.Combine(Path.GetTempPath(), "stc_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(klasor)
         Calistir("UPDATE FirmaParametre SET Deger = '" & klasor & "' WHERE ParametreRef = 'DT_DOSYA_GIDEN'")
+        Calistir("INSERT INTO SaticiGrup VALUES (1, 'YURTİÇİ', 0)")
+        Calistir("UPDATE Satici SET SaticiGrupRef = 1 WHERE SaticiRef = 1")
         Dim f = Ac(Of frmSaticilar)()
         Assert.Equal(2, f.lvSatici.Items.Count)
+        ' The first group filters; the blank row 0 before it does not.
+        f.cbSaticiGrup.SelectedIndex = 1
+        Tikla(f, "btnAra_Click")
+        Assert.Equal("1", f.lvSatici.Items.Cast(Of ListViewItem).Single().Text)
+        f.cbSaticiGrup.SelectedIndex = 0
         f.txtUnvan.Text = "beta"
         Tikla(f, "btnAra_Click")
         Assert.Equal(1, f.lvSatici.Items.Count)
