@@ -174,7 +174,7 @@ Public Class GonderTests
         Cevap = DialogResult.No
         Cagir(f, "lblDosyaFTP_LinkClicked", Nothing, Nothing)
         Assert.Contains("2 defa FTP ve/veya Mail yolu ile dosya gönderilmiş", Mesajlar.Last())
-        ftpF.Close() : sftpF.Close()
+        For Each t As Form In {ftpF, sftpF} : Cagir(t, "btnCikis_Click", Nothing, EventArgs.Empty) : Next
     End Sub
 
     <Fact>
