@@ -62,15 +62,16 @@ Namespace Shorty.Windows.Forms
             Dim sep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             Dim at As Integer = SelectionStart
             Dim selEnd As Integer = at + SelectionLength
+            ' The text as it would be with the selection removed.
+            Dim rest As String = Text.Remove(at, SelectionLength)
             If e.KeyChar = "-"c Then
-                e.Handled = Not AllowNegative OrElse at <> 0 OrElse Text.Remove(at, SelectionLength).StartsWith("-")
+                e.Handled = Not AllowNegative OrElse at <> 0 OrElse rest.StartsWith("-")
                 Return
             End If
             e.Handled = True
             If Not Char.IsDigit(e.KeyChar) AndAlso (e.KeyChar.ToString <> sep OrElse NumericScaleOnFocus <= 0) Then Return
             If NumericScaleOnFocus <= 0 Then
                 ' Whole numbers: the digit goes in as typed, within the precision.
-                Dim rest As String = Text.Remove(at, SelectionLength)
                 e.Handled = rest.Count(Function(c) Char.IsDigit(c)) >= NumericPrecision OrElse (rest.StartsWith("-") AndAlso at = 0)
                 Return
             End If

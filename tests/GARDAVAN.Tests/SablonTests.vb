@@ -12,7 +12,7 @@ Public Class SablonTests
     Private Shared Sub Baslat()
         YeniVeritabani()
         ADovizRef = 0
-        For Each liste In {BankaListe, BankaSubeListe, DovizTurleri, FirmaListe}
+        For Each liste In {BankaListe, BankaSubeListe, DovizTurleri}
             liste.Clear()
         Next
         BankaListeOlustur()
