@@ -460,7 +460,7 @@ Partial Class frmSablon
         '
         'lvSablon
         '
-        Me.lvSablon.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
+        Me.lvSablon.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left
         Me.lvSablon.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.chKolonAdi, Me.chKolonAciklama, Me.chBaslangic, Me.chUzunluk})
         Me.lvSablon.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
         Me.lvSablon.FullRowSelect = True

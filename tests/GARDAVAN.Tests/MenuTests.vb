@@ -88,7 +88,8 @@ Public Class MenuTests
         End Try
     End Sub
 
-    ' Each link opens its screen once as an MDI child (a second click brings it back), with no message;
+    ' Each link opens its screen once as an MDI child (a second click brings it back), with no message
+    ' (frmSablon's list within the form, above its buttons);
     ' Çıkış asks first and keeps the menu open on No.
     <Fact>
     Public Sub EveryMenuLinkOpensItsScreenAndExitAsks()
@@ -103,6 +104,8 @@ Public Class MenuTests
             Dim acik As String = String.Join(",", f.MdiChildren.Select(Function(c) c.GetType().Name))
             If acik <> Linkler(i, 1) Then hatalar.Add(Linkler(i, 0) & " opened [" & acik & "]")
             If Mesajlar.Count > 0 Then hatalar.Add(Linkler(i, 0) & " said: " & String.Join(" | ", Mesajlar))
+            Dim sb As frmSablon = f.MdiChildren.OfType(Of frmSablon)().FirstOrDefault()
+            If sb IsNot Nothing AndAlso Not New Drawing.Rectangle(0, 0, sb.ClientSize.Width, sb.Panel3.Top).Contains(sb.lvSablon.Bounds) Then hatalar.Add("frmSablon's list " & sb.lvSablon.Bounds.ToString & " runs out of " & sb.ClientSize.ToString & " or over its buttons at " & sb.Panel3.Top)
             For Each c As Form In f.MdiChildren
                 c.Dispose()
             Next
