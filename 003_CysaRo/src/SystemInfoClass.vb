@@ -46,7 +46,11 @@ Public Class SystemInfoClass
     End Function
     Public Shared Function CheckIf64Bit() As Boolean
         Dim strProcessorArchitecture As String
-        strProcessorArchitecture = Environment.GetEnvironmentVariable("PROCESSOR_ARCHITECTURE")
+        ' A 32-bit process on a 64-bit OS sees the OS architecture in PROCESSOR_ARCHITEW6432.
+        strProcessorArchitecture = Environment.GetEnvironmentVariable("PROCESSOR_ARCHITEW6432")
+        If String.IsNullOrEmpty(strProcessorArchitecture) Then
+            strProcessorArchitecture = Environment.GetEnvironmentVariable("PROCESSOR_ARCHITECTURE")
+        End If
         ' Values such as AMD64 or IA64 count as 64-bit; x86 does not.
         If strProcessorArchitecture.Contains("64") = True Then
             Return True
