@@ -420,7 +420,7 @@ Module Globals
         End Try
     End Function
 
-    Public Function bankaKodVer(ByVal pBankaAd As Long) As Long
+    Public Function bankaKodVer(ByVal pBankaAd As String) As Long
         Try
             For Each k As String In BankaListe.Keys
                 If BankaListe.Item(k) = pBankaAd Then Return Convert.ToInt64(k)
@@ -431,7 +431,7 @@ Module Globals
         End Try
     End Function
 
-    Public Function subeKodVer(ByVal pBnkRef As Long, ByVal pSubeAd As Long) As Long
+    Public Function subeKodVer(ByVal pBnkRef As Long, ByVal pSubeAd As String) As Long
         Dim cnn As New OleDb.OleDbConnection
         cnn.ConnectionString = cnnStr
         cnn.Open()
@@ -794,7 +794,12 @@ Module Globals
         ds.Tables.Add(pTip)
 
         da = New OleDb.OleDbDataAdapter(sql, cnnGardavan)
-        da.Fill(ds.Tables(pTip))
+        Try
+            da.Fill(ds.Tables(pTip))
+        Finally
+            da.Dispose()
+            cnnGardavan.Close()
+        End Try
 
         For c = 0 To (ds.Tables(pTip).Columns.Count - 1)
             pLvLogs.Columns.Add(ds.Tables(pTip).Columns(c).ColumnName, Convert.ToInt32(col(c)), HorizontalAlignment.Left)
