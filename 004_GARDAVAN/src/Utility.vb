@@ -449,6 +449,7 @@ L0:
         Dim sqlTxt As String
 
         cnn.ConnectionString = cnnStr
+        Try
         cnn.Open()
         sqlTxt = "SELECT SonNo FROM Sonnum WHERE TabloAd = ?"
         cmd.CommandText = sqlTxt
@@ -461,8 +462,10 @@ L0:
         sqlTxt = "UPDATE Sonnum SET SonNo = " & tutar & " WHERE TabloAd = ?"
         cmd.CommandText = sqlTxt
         cmd.ExecuteNonQuery()
+        Finally
         cmd.Dispose()
         cnn.Close()
+        End Try
         cnn = Nothing
         Return tutar
     End Function
@@ -509,11 +512,13 @@ L0:
         Dim cmd As New OleDbCommand
         Dim daSonnum As OleDbDataAdapter
         Dim dsSonnum As New DataSet
+        Dim cmdBuilderSonnum As OleDbCommandBuilder
         Dim sqlSTR As String
         Dim i As Integer
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
+        Try
         sqlSTR = "SELECT * FROM Sonnum"
         If pTabloAd <> "" Then
             sqlSTR += " WHERE TabloAd = ?"
@@ -530,10 +535,9 @@ L0:
             dsSonnum.Tables("Sonnum").Rows(i).Item("SonNo") = cmd.ExecuteScalar
         Next
 
-        Dim cmdBuilderSonnum As OleDbCommandBuilder = New OleDbCommandBuilder(daSonnum)
+        cmdBuilderSonnum = New OleDbCommandBuilder(daSonnum)
         daSonnum.UpdateCommand = cmdBuilderSonnum.GetUpdateCommand()
 
-        Try
             daSonnum.Update(dsSonnum.Tables("Sonnum"))
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : Globals" & vbCr & _
@@ -545,7 +549,7 @@ L0:
         Finally
             dsSonnum.Dispose()
             cmd.Dispose()
-            cmdBuilderSonnum.Dispose()
+            If cmdBuilderSonnum IsNot Nothing Then cmdBuilderSonnum.Dispose()
             daSonnum.Dispose()
             cnn.Close()
             cnn = Nothing
@@ -577,7 +581,7 @@ L0:
         Next
 
         Dim str As String = "{0," & pSaSol & pUzn & ":" & doldur & "}"
-        str = String.Format(str, Left(pGir, pUzn))
+        If pSaSol = "-" Then str = Left(pGir, pUzn).PadRight(pUzn, pDoldur) Else str = Left(pGir, pUzn).PadLeft(pUzn, pDoldur)
         Return str
     End Function
 
@@ -634,7 +638,7 @@ L0:
     Public Function vknKontrol(ByVal pVkn As String, ByVal pKontrolTam As Boolean) As Boolean
         If pKontrolTam = False AndAlso pVkn.Length = 0 Then Return True
 
-        If Val(pVkn).ToString.Length <> 10 Then Return False
+        If pVkn.Length <> 10 OrElse Format(Val(pVkn), "0000000000") <> pVkn Then Return False
         pVkn = Format(n2d(pVkn), "0000000000")
         Dim V1 As Double
         Dim t1 As Double
@@ -694,7 +698,7 @@ L0:
                 Return CDbl(sqlStr)
             End If
         Catch ex As Exception
-            Return 0
+            Throw
         Finally
             cmd.Dispose()
             cnn.Close()
@@ -721,7 +725,7 @@ L0:
                 Return CDbl(sqlStr)
             End If
         Catch ex As Exception
-            Return 0
+            Throw
         Finally
             cmd.Dispose()
             cnn.Close()
@@ -812,7 +816,7 @@ L0:
             ondalikKisim = ondalikKisim & "0"
         End If
 
-        tt = (n2d(tamKisim) + n2d(ondalikKisim) / 100).ToString("#0.00")
+        tt = (n2d(tamKisim) + n2d(ondalikKisim) / 10 ^ ondalikKisim.Length).ToString("#0.00")
         Return tt
     End Function
 
