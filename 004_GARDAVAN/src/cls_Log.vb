@@ -77,6 +77,7 @@ Public Class cls_Log
 		_Rs_B = New DataSet
 		cnn.ConnectionString = cnnStr
 		cnn.Open()
+		Try
 		' Reads the record to copy. TabloAd and RefNoAd name the table and its key column, and
 		' RefNo gives the key value.
 		sql = "SELECT * FROM " & dTabloAd & " WHERE " & dUKodAd & " = " & dUKod
@@ -115,11 +116,13 @@ Public Class cls_Log
 		cnb = New OleDb.OleDbCommandBuilder(da_A)
 		da_A.InsertCommand = cnb.GetInsertCommand
 		da_A.Update(_Rs_B.Tables(dTabloAd & "_Log"))
+		Finally
 		_Rs_A.Dispose()
 		_Rs_B.Dispose()
-		cnb.Dispose()
+		If cnb IsNot Nothing Then cnb.Dispose()
 		da_A.Dispose()
 		cnn.Close()
+		End Try
 		cnn = Nothing
 	End Sub
 End Class
