@@ -36,8 +36,9 @@ Public Class frmBankaSube
     ''' Counts only banks not marked deleted, so it matches the rows lvBankaDoldur shows.
     ''' </summary>
     Private Sub bankaSay()
+        Dim cnn As New OleDbConnection
+
         Try
-            Dim cnn As New OleDbConnection
             cnn.ConnectionString = cnnStr
             cnn.Open()
 
@@ -54,6 +55,8 @@ Public Class frmBankaSube
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+        Finally
+            cnn.Close()
         End Try
     End Sub
 
@@ -82,6 +85,8 @@ Public Class frmBankaSube
 
             LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
 
+        Finally
+            cnn.Close()
         End Try
     End Sub
 
@@ -179,7 +184,7 @@ Public Class frmBankaSube
             LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
 
             ds.Dispose()
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cnx.Close()
             cnx = Nothing
         End Try
@@ -249,6 +254,8 @@ Public Class frmBankaSube
 
             LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
             '-------------------------------------
+        Finally
+            cnx.Close()
         End Try
     End Sub
 
@@ -1261,6 +1268,7 @@ Public Class frmBankaSube
         Dim drw_Bnk As DataRow, ds_Bnk As New DataSet
         Dim drw_Sbe As DataRow, ds_Sbe As New DataSet
         Dim myBankaKod As Long = 0
+        Dim sOkunan As System.IO.StreamReader = Nothing
 
         Try
             '-----------------------------------------------------
@@ -1292,7 +1300,6 @@ Public Class frmBankaSube
             da.Fill(ds_Sbe, "Subeler_Temp")
 
             '--- Dosyadan okunan OKU ve  ON BELLEGE yaz----
-            Dim sOkunan As System.IO.StreamReader
             ' Encoding.Default is the system ANSI code page. The file must be saved in that page
             ' for Turkish letters to load correctly.
             sOkunan = New System.IO.StreamReader(txtDosyaAd.Text, System.Text.Encoding.Default)
@@ -1323,6 +1330,7 @@ Public Class frmBankaSube
                 ' Remembers this line's bank code for the grouping check on the next line.
                 myBankaKod = mySubs(0).ToString
             End While
+            sOkunan.Close()
 
             '--Datadan ON BELLEDEKI Bankalar_Temp yazılıyor---
             '-------------------------------------------------
@@ -1420,6 +1428,20 @@ Public Class frmBankaSube
         Catch ex As Exception
             '-----------------------------------------------------
             Dim mesaj As String = ex.ToString
+
+            If sOkunan IsNot Nothing Then sOkunan.Close()
+            pCmd.Dispose()
+            da.Dispose()
+            cb.Dispose()
+            If cnn IsNot Nothing Then cnn.Close()
+
+            MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & _
+                            "Hata fonksiyonu : btnYukle_Click()" & vbCr & _
+                            "Hata oluştu" & vbCr & _
+                            mesaj, "ÖRNEKBANK İLETİ - HATA", _
+                            MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+            LogManager.Log(Me.Name, mesaj, CType(0, LogManager.LogType)) 'LOG
 
         End Try
         Me.Cursor = Cursors.Default
