@@ -266,14 +266,14 @@ Public Class frmBankaSubeDuzelt
 
                 lblHesapOldStc.Text = dr("Hesap").ToString
                 lblDovizAdOldStc.Text = dr("DovizAd").ToString
+                If dr("HesapTip").ToString = "0" Then
+                    rbHesapNo.Checked = True
+                Else
+                    rbIbanNo.Checked = True
+                End If
+                txtHesapNo.Text = dr("HesapNo").ToString
+                txtIbanNo.Text = dr("IbanNo").ToString
             End If
-            If dr("HesapTip").ToString = "0" Then
-                rbHesapNo.Checked = True
-            Else
-                rbIbanNo.Checked = True
-            End If
-            txtHesapNo.Text = dr("HesapNo").ToString
-            txtIbanNo.Text = dr("IbanNo").ToString
             dr.Close()
             cmd.Dispose()
 
@@ -285,6 +285,7 @@ Public Class frmBankaSubeDuzelt
                                 "Hata oluştu" & vbCr & _
                                 ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.DB)
+            If conn IsNot Nothing Then conn.Close()
         End Try
     End Sub
 
@@ -314,7 +315,7 @@ Public Class frmBankaSubeDuzelt
                 ' Tag holds OdemeDetayRef, the key that save and delete update. Text holds
                 ' OdemeRef, which btnSilOdm_Click passes on to odemeAdetTutarGuncelle.
                 lblOdemeRef.Tag = dr("OdemeDetayRef").ToString
-                lblOdemeTarih.Text = Format(dr("OdemeTarih").ToString, "ddMMyyyy")
+                lblOdemeTarih.Text = Format(dr("OdemeTarih"), "ddMMyyyy")
                 lblBankaOldOdm.Text = dr("BankaAd").ToString
                 If dr("SilindiBanka").ToString = "0" Then
                     lblBankaOldOdmImg.Text = ""
@@ -344,14 +345,14 @@ Public Class frmBankaSubeDuzelt
                 ' Save and delete parse this text back with n2d for the approval amount, so it
                 ' must keep a format n2d reads.
                 lblTutar.Text = Format(Utility.n2d(dr("Tutar").ToString), "#,##0.00")
+                If dr("HesapTip").ToString = "0" Then
+                    rbHesapNoOdm.Checked = True
+                Else
+                    rbIbanNoOdm.Checked = True
+                End If
+                txtHesapNoOdm.Text = dr("HesapNo").ToString
+                txtIbanNoOdm.Text = dr("IbanNo").ToString
             End If
-            If dr("HesapTip").ToString = "0" Then
-                rbHesapNoOdm.Checked = True
-            Else
-                rbIbanNoOdm.Checked = True
-            End If
-            txtHesapNoOdm.Text = dr("HesapNo").ToString
-            txtIbanNoOdm.Text = dr("IbanNo").ToString
             dr.Close()
             cmd.Dispose()
             conn.Close()
@@ -774,6 +775,7 @@ Public Class frmBankaSubeDuzelt
                "Devam etmek istiyor musunuz?"
         ' Button2 makes No the default, so pressing Enter does not save.
         If MessageBox.Show(msgC, "WELVETO İLETİ - DİKKAT", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
+        Try
         conn = New OleDbConnection
         logSinif = New cls_Log
         conn.ConnectionString = cnnStr
@@ -827,6 +829,15 @@ Public Class frmBankaSubeDuzelt
         lvSatici.Items(lvSatici.SelectedItems(0).Index).Remove()
         Call temizleStc()
         Call temizleStcYeni()
+        Catch ex As Exception
+            MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & _
+                              "Hata fonksiyonu : " & "btnKaydet_Click()" & vbCr & _
+                              "Hata oluştu" & vbCr & _
+                               ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.DB)
+        Finally
+            If conn IsNot Nothing Then conn.Close()
+        End Try
 
     End Sub
 
