@@ -6,6 +6,7 @@ Imports CysaRo
 ''' </summary>
 Public Class frmFTP2Welveto
     Public clsHand As ftp
+    Private pGirisOldu As Boolean
     Public pOdemeRef As Long = 0
     Public f_GidenAdres, f_GidenDosya, f_GelenAdres As String
     Public Sub New()
@@ -63,6 +64,8 @@ Public Class frmFTP2Welveto
                     End If
             End Select
         Loop
+        rdr.Close()
+        cnn.Close()
 
 
     End Sub
@@ -104,8 +107,8 @@ Public Class frmFTP2Welveto
                 lvFtp.Items(j).SubItems.Add("")
                 j = j + 1
             End If
-            clsHand.FRemoteAdres = s
             clsHand.degisFolder(s)
+            clsHand.FRemoteAdres = s
             clsHand.GetDirectoryList()
 
             If clsHand.items.Length > 0 Then
@@ -167,6 +170,7 @@ Public Class frmFTP2Welveto
         txtLog.ScrollToCaret()
     End Sub
     Private Sub OnLoginState(ByVal sender As Object, ByVal e As Loginargs)
+        pGirisOldu = CBool(e.Data)
         txtLog.AppendText(vbCrLf & "* Logon State=" + e.Data.ToString)
         txtLog.SelectAll()
         txtLog.ScrollToCaret()
@@ -235,6 +239,14 @@ Public Class frmFTP2Welveto
     Private Sub btnBaglan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBaglan.Click
         Try
             ErrorProvider1.Dispose()
+            If IsNothing(clsHand) = False Then
+                Try
+                    clsHand.Disconnect()
+                Catch exKes As Exception
+                    LogManager.Log(Me.Name, exKes.ToString, LogManager.LogType.Error)
+                End Try
+                clsHand = Nothing
+            End If
             ' A port that is not a number, or does not fit in a Short (above 32767), throws here
             ' and is reported by the outer handler.
             clsHand = New ftp(txtIP.Text.ToString, _
@@ -250,6 +262,7 @@ Public Class frmFTP2Welveto
             AddHandler clsHand.OnGetFile, AddressOf OnGetFile
 
             Dim pHata As String = "Hata Yeri : frmFTP" + vbCr + "Hata fonksiyonu : btnBaglan_Click()" + vbCr + "<Bağlanamadı>" + vbCr
+            pGirisOldu = False
             Try
                 clsHand.Connect()
                 clsHand.Login()
@@ -267,6 +280,10 @@ Public Class frmFTP2Welveto
             Catch ex As Exception
                 MessageBox.Show(pHata + ex.Message.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
+            If Not pGirisOldu Then
+                clsHand.Disconnect()
+                clsHand = Nothing
+            End If
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " + Me.Name + vbCr + "Hata fonksiyonu : btnBaglan_Click()" + vbCr + "Hata oluştu" + vbCr + ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
