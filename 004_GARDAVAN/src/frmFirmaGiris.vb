@@ -195,8 +195,8 @@ Public Class frmFirmaGiris
     Private Sub kayitGetirFirma()
         Dim cnn As New OleDbConnection()
         Dim cmd As New OleDbCommand()
+        Dim rs As OleDbDataReader = Nothing
         Try
-            Dim rs As OleDbDataReader
             cnn.ConnectionString = cnnStr
             cnn.Open()
 
@@ -241,6 +241,10 @@ Public Class frmFirmaGiris
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : kayitGetirFirma()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "DEMO PORTAL - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Medium)
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            cmd.Dispose()
+            cnn.Close()
         End Try
     End Sub
 
@@ -465,6 +469,9 @@ Public Class frmFirmaGiris
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : kaydetFirma()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "DEMO PORTAL - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Medium)
+        Finally
+            cmd.Dispose()
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
     End Sub
 
