@@ -43,6 +43,7 @@ Public Class frmFirmalar
         Dim dr As OleDbDataReader
         dr = cmd.ExecuteReader
         Dim i As Integer = 0
+        Try
         Do While dr.Read()
 
             ' Items(i) is the row just added. That holds only because the list was cleared above
@@ -58,7 +59,7 @@ Public Class frmFirmalar
             Else
                 ' Mid returns an empty string past the end, so a shorter value still gets all
                 ' seven space-separated groups.
-                strSQl = Mid(dr("Hesap"), 1, 4)
+                strSQl = Mid(dr("Hesap").ToString, 1, 4)
                 strSQl = strSQl & " " & Mid(dr("Hesap").ToString, 5, 4)
                 strSQl = strSQl & " " & Mid(dr("Hesap").ToString, 9, 4)
                 strSQl = strSQl & " " & Mid(dr("Hesap").ToString, 13, 4)
@@ -71,9 +72,11 @@ Public Class frmFirmalar
             lvFirmaListe.Items(i).SubItems.Add(dr("Silindi").ToString)
             i += 1
         Loop
-        dr.Close()
-        cmd.Dispose()
-        cnn.Close()
+        Finally
+            dr.Close()
+            cmd.Dispose()
+            cnn.Close()
+        End Try
         cnn = Nothing
     End Sub
 
@@ -161,9 +164,15 @@ Public Class frmFirmalar
             cnn.Open()
             Dim strSQl As String = "UPDATE Firma SET Silindi = 1 WHERE FirmaRef = " & n2i(lvFirmaListe.SelectedItems(0).Text)
             Dim cmd As OleDbCommand = New OleDbCommand(strSQl, cnn)
-            cmd.ExecuteNonQuery()
-            ' Open approvals are closed only when the count is non-zero.
-            If firmaOnayAcikAdet(n2i(lvFirmaListe.SelectedItems(0).Text)) <> 0 Then firmaOnayHrkKapat(n2i(lvFirmaListe.SelectedItems(0).Text))
+            Try
+                cmd.ExecuteNonQuery()
+                ' Open approvals are closed only when the count is non-zero.
+                If firmaOnayAcikAdet(n2i(lvFirmaListe.SelectedItems(0).Text)) <> 0 Then firmaOnayHrkKapat(n2i(lvFirmaListe.SelectedItems(0).Text))
+            Catch
+                cmd.Dispose()
+                cnn.Close()
+                Throw
+            End Try
             ' Deleting the company in use clears AFirmaRef before acilis runs.
             If AFirmaRef = n2l(lvFirmaListe.SelectedItems(0).Text) Then
                 AFirmaRef = 0
