@@ -263,6 +263,8 @@ Partial Public Class frmGonder
                 MessageBox.Show("Talimat Adresi hatalı" & Chr(13) & _
                     "Lütfen Sistem Tanımları ekranından kontrol ediniz", _
                     "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                cmd.Dispose()
+                cnn.Close()
                 Exit Sub
             End If
 
@@ -363,6 +365,9 @@ Kapat:
                 "Hata fonksiyonu : talimatDetay()" & Chr(13) & _
                 "Hata oluştu" & Chr(13) & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Error)
+            If rd IsNot Nothing Then rd.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
 
     End Sub
@@ -391,6 +396,7 @@ Kapat:
             If Not folderVarmi(rpt_dir) Then
                 MessageBox.Show("Talimat Adresi hatalı" & Chr(13) & _
                     "Lütfen Sistem Tanımları ekranından kontrol ediniz", "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                cnn.Close()
                 Exit Sub
             End If
 
