@@ -132,6 +132,8 @@ Partial Public Class frmGonder
 
             cnn = Nothing
         Catch ex As Exception
+            If rdr IsNot Nothing Then rdr.Close()
+            If cnn IsNot Nothing Then cnn.Close()
             MessageBox.Show("Hata Yeri : " & Me.Name & _
                      Chr(13) & "Hata fonksiyonu : talimatCariSourceYap()" & _
                      Chr(13) & "Hata oluştu" & _
@@ -174,6 +176,8 @@ Partial Public Class frmGonder
             cmd.Dispose()
             cnn.Dispose()
         Catch ex As Exception
+            If rdr IsNot Nothing Then rdr.Close()
+            cnn.Close()
             MessageBox.Show("Hata Yeri : " & Me.Name & _
                          Chr(13) & "Hata fonksiyonu : talimatImza_Doldur()" & _
                          Chr(13) & "Hata oluştu" & _
