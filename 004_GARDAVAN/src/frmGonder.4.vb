@@ -48,6 +48,7 @@ Partial Public Class frmGonder
             Dim fs As StreamWriter
             Dim satirAciklamaUzunluk As Integer
 
+            Try
             skSatirAciklama = False
             dosyaAd = parametreVer(AFirmaRef, "DT_DOSYA_GIDEN")
             satirAciklamaUzunluk = n2i(parametreVer(AFirmaRef, "DT_SATIR_ACIKLAMA_UZUN"))
@@ -285,6 +286,7 @@ Partial Public Class frmGonder
                 log.RefNo = pOdemeRef
                 log.logYukle()
             End If
+            Finally
             ' When the folder check failed, fs and dadapter are still Nothing; these calls throw
             ' and are swallowed, and the Finally still releases the data set and connection.
             Try
@@ -298,6 +300,7 @@ Partial Public Class frmGonder
                 dset.Dispose()
                 cnn.Close()
                 cnn = Nothing
+            End Try
             End Try
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : " & "lblDosyaYarat_LinkClicked()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -427,7 +430,7 @@ Partial Public Class frmGonder
                 If Not OnayYetki.yetkiIslemSor(AFirmaRef, AKulRef, 3, 6) Then Exit Sub
             End If
 
-            Dim cnn As New OleDb.OleDbConnection
+            Using cnn As New OleDb.OleDbConnection
             cnn.ConnectionString = cnnStr
             cnn.Open()
             ' BU FONKSIYON DA lbtalimat_cnn((ISLEMREF))  KULLANILABILINIR.
@@ -447,15 +450,17 @@ Partial Public Class frmGonder
             Dim sqlStr As String = "UPDATE TalimatImza SET SiraNo = " & sira & _
             " WHERE TlmImzaRef = " & Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimat, lbTalimat.SelectedIndex)
 
-            Dim cmd As New OleDb.OleDbCommand(sqlStr, cnn)
+            Using cmd As New OleDb.OleDbCommand(sqlStr, cnn)
             cmd.ExecuteNonQuery()
 
             ' Removal comes after the UPDATE because the UPDATE reads ItemData through
             ' SelectedIndex, which changes once the item is gone.
             lbTalimat.Items.RemoveAt(lbTalimat.SelectedIndex)
             cmd.Dispose()
+            End Using
 
             cnn.Dispose()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : " & "lbTalimat_DoubleClick()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CysaRo.LogManager.Log(Me.Name, ex.ToString, LogType.Error)
@@ -484,23 +489,32 @@ Partial Public Class frmGonder
                 If Not OnayYetki.yetkiIslemSor(AFirmaRef, AKulRef, 3, 6) Then Exit Sub
             End If
 
-            Dim cnn As New OleDb.OleDbConnection
+            Using cnn As New OleDb.OleDbConnection
             cnn.ConnectionString = cnnStr
             cnn.Open()
 
             ' BU FONKSIYON DA lbtalimat_cnn((ISLEMREF))  KULLANILABILINIR.
-            lbTalimat.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lbTalimatSon, lbTalimatSon.SelectedIndex), Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimatSon, lbTalimatSon.SelectedIndex)))
             ' SiraNo 0 puts the signer back among the unordered ones.
             Dim sqlStr As String = "UPDATE TalimatImza SET SiraNo = 0 WHERE TlmImzaRef = " & Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimatSon, lbTalimatSon.SelectedIndex)
-            Dim cmd As New OleDb.OleDbCommand(sqlStr, cnn)
+            Using cmd As New OleDb.OleDbCommand(sqlStr, cnn)
 
             cmd.ExecuteNonQuery()
+            lbTalimat.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lbTalimatSon, lbTalimatSon.SelectedIndex), Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimatSon, lbTalimatSon.SelectedIndex)))
 
             ' Removed only after the UPDATE has read ItemData through SelectedIndex.
             lbTalimatSon.Items.RemoveAt(lbTalimatSon.SelectedIndex)
+            cmd.CommandText = "UPDATE TalimatImza SET SiraNo = ? WHERE TlmImzaRef = ?"
+            For i As Integer = 0 To lbTalimatSon.Items.Count - 1
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@SiraNo", i + 1)
+                cmd.Parameters.AddWithValue("@TlmImzaRef", Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimatSon, i))
+                cmd.ExecuteNonQuery()
+            Next
             cmd.Dispose()
+            End Using
 
             cnn.Dispose()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : " & "lbTalimatSon_DoubleClick()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)

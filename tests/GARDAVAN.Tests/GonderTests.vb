@@ -209,7 +209,7 @@ Public Class GonderTests
         Assert.Equal("1:2,2:1", Deger("SELECT group_concat(TlmImzaRef || ':' || SiraNo) FROM TalimatImza"))
         f.lbTalimatSon.SelectedIndex = 0
         Cagir(f, "lbTalimatSon_DoubleClick", Nothing, EventArgs.Empty)
-        Assert.Equal("1:2,2:0", Deger("SELECT group_concat(TlmImzaRef || ':' || SiraNo) FROM TalimatImza"))
+        Assert.Equal("1:1,2:0", Deger("SELECT group_concat(TlmImzaRef || ':' || SiraNo) FROM TalimatImza"))
         Assert.Equal(1, f.lbTalimatSon.Items.Count)
     End Sub
 
