@@ -78,7 +78,7 @@ Partial Public Class frmGonder
         Dim trn As OleDbTransaction = Nothing
         Try
             If Me.lbTalimatSon.Items.Count <= 1 Then Exit Sub
-            If Me.lbTalimatSon.SelectedIndex >= Me.lbTalimatSon.Items.Count - 1 Then Exit Sub
+            If Me.lbTalimatSon.SelectedIndex < 0 OrElse Me.lbTalimatSon.SelectedIndex >= Me.lbTalimatSon.Items.Count - 1 Then Exit Sub
 
             Dim strTmp(1) As String
             cn.ConnectionString = cnnStr
