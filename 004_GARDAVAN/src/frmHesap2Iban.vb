@@ -31,13 +31,14 @@ Public Class frmHesap2Iban
     Private Sub lvWelveto_Doldur()
 
         Dim cnnOleDb As New OleDb.OleDbConnection
-        Dim cmdOleDb As OleDb.OleDbCommand
-        Dim rdrOleDb As OleDb.OleDbDataReader
+        Dim cmdOleDb As OleDb.OleDbCommand = Nothing
+        Dim rdrOleDb As OleDb.OleDbDataReader = Nothing
         Dim strSatici As String
         Dim iLoop As Integer
 
         cnnOleDb.ConnectionString = cnnStr
         cnnOleDb.Open()
+        Try
 
         strSatici = "SELECT S_B.SaticiRef, S_B.SaticiCode, S_B.Unvan, SH_B.SaticiHspRef, SH_B.Hesap, SH_B.DovizRef, SH_B.SubeKod, SB.SubeAd"
         strSatici = strSatici & " FROM (SaticiAktif_Bekleyenli AS S_B INNER JOIN SaticiHesapAktif_Bekleyenli AS SH_B ON S_B.SaticiRef = SH_B.SaticiRef)"
@@ -66,22 +67,25 @@ Public Class frmHesap2Iban
             iLoop = iLoop + 1
         Loop
 
-        rdrOleDb.Close()
-        cmdOleDb.Dispose()
+        Finally
+        If rdrOleDb IsNot Nothing Then rdrOleDb.Close()
+        If cmdOleDb IsNot Nothing Then cmdOleDb.Dispose()
         cnnOleDb.Close()
         cnnOleDb = Nothing
+        End Try
     End Sub
 
     Private Sub lvDiger_Doldur()
 
         Dim cnnOleDb As New OleDb.OleDbConnection
-        Dim cmdOleDb As OleDb.OleDbCommand
-        Dim rdrOleDb As OleDb.OleDbDataReader
+        Dim cmdOleDb As OleDb.OleDbCommand = Nothing
+        Dim rdrOleDb As OleDb.OleDbDataReader = Nothing
         Dim strSatici As String
         Dim iLoop As Integer
 
         cnnOleDb.ConnectionString = cnnStr
         cnnOleDb.Open()
+        Try
 
         strSatici = "SELECT S_B.SaticiRef, S_B.SaticiCode, S_B.Unvan, SH_B.SaticiHspRef, SH_B.Hesap, SH_B.DovizRef, SH_B.BankaKod, B.BankaAd, SH_B.SubeKod, SB.SubeAd"
         strSatici = strSatici & " FROM ((SaticiAktif_Bekleyenli AS S_B INNER JOIN SaticiHesapAktif_Bekleyenli AS SH_B ON S_B.SaticiRef = SH_B.SaticiRef)"
@@ -110,10 +114,12 @@ Public Class frmHesap2Iban
             iLoop = iLoop + 1
         Loop
 
-        rdrOleDb.Close()
-        cmdOleDb.Dispose()
+        Finally
+        If rdrOleDb IsNot Nothing Then rdrOleDb.Close()
+        If cmdOleDb IsNot Nothing Then cmdOleDb.Dispose()
         cnnOleDb.Close()
         cnnOleDb = Nothing
+        End Try
     End Sub
 
     Private Sub temizleDiger()
@@ -202,8 +208,8 @@ Public Class frmHesap2Iban
 
     Private Sub btnHesap2Iban_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHesap2Iban.Click
 
-        Dim cnnOleDb As OleDb.OleDbConnection
-        Dim cmmOleDb As OleDb.OleDbCommand
+        Dim cnnOleDb As OleDb.OleDbConnection = Nothing
+        Dim cmmOleDb As OleDb.OleDbCommand = Nothing
         Dim iLoop As Integer
         Dim lToplam As Long
         Dim strIbanNo As String
@@ -227,7 +233,6 @@ Public Class frmHesap2Iban
                         ' An empty result skips the row: it stays checked, is not written and is
                         ' not counted.
                         If strIbanNo <> "" Then
-                            .Items.Item(iLoop).SubItems.Item(8).Text = strIbanNo
 
                             ' Hesap and IbanNo both get the IBAN, and HesapTip becomes 1. The load
                             ' queries only take HesapTip = 0, so converted accounts are not listed
@@ -241,6 +246,8 @@ Public Class frmHesap2Iban
                             cmmOleDb.Parameters.AddWithValue("@IbanNo", strIbanNo)
                             cmmOleDb.Parameters.AddWithValue("@SaticiHspRef", CLng(.Items.Item(iLoop).SubItems(3).Text))
                             cmmOleDb.ExecuteNonQuery()
+
+                            .Items.Item(iLoop).SubItems.Item(8).Text = strIbanNo
 
                             ' Column 8 is already filled at this point, so ItemCheck keeps the row
                             ' unchecked from now on.
@@ -262,6 +269,9 @@ Public Class frmHesap2Iban
         Catch exp As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : btnHesap2Iban_Click()" & vbCr & "Hata oluştu" & vbCr & exp.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CysaRo.LogManager.Log(Me.Name, exp.ToString())
+        Finally
+            If cmmOleDb IsNot Nothing Then cmmOleDb.Dispose()
+            If cnnOleDb IsNot Nothing Then cnnOleDb.Dispose()
         End Try
 
     End Sub
@@ -294,8 +304,8 @@ Public Class frmHesap2Iban
 
     Private Sub btnHesap2IbanDiger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHesap2IbanDiger.Click
 
-        Dim cnnOleDb As OleDb.OleDbConnection
-        Dim cmmOleDb As OleDb.OleDbCommand
+        Dim cnnOleDb As OleDb.OleDbConnection = Nothing
+        Dim cmmOleDb As OleDb.OleDbCommand = Nothing
         Dim lToplam As Long
         Dim strSQL As String
 
@@ -350,6 +360,9 @@ Public Class frmHesap2Iban
         Catch exp As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : btnHesap2IbanDiger_Click()" & vbCr & "Hata oluştu" & vbCr & exp.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CysaRo.LogManager.Log(Me.Name, exp.ToString())
+        Finally
+            If cmmOleDb IsNot Nothing Then cmmOleDb.Dispose()
+            If cnnOleDb IsNot Nothing Then cnnOleDb.Dispose()
         End Try
 
     End Sub
