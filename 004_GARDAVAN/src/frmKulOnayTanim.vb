@@ -413,7 +413,7 @@ Public Class frmKulOnayTanim
         tmpStr += "OnayIslemRef = " & pOIref.ToString & " AND "
         ' The limit is part of the key because one operation can hold several entries that differ
         ' only by limit.
-        tmpStr += "OnayLimit = " & CStr(pOLref)
+        tmpStr += "OnayLimit = " & pOLref.ToString(Globalization.CultureInfo.InvariantCulture)
 
         dvKOY_T.Table = dsKOY.Tables("KulOnayYetkiSorguFull")
         dvKOY_T.RowFilter = tmpStr
@@ -739,10 +739,10 @@ Public Class frmKulOnayTanim
             ' İşlem yapılacak DataView'lar
             dvKOM_E.Table = dsKOM.Tables("KulOnayMatrixSorgu")
             If rbOdeme.Checked Then
-                dvKOM_E.RowFilter = "FirmaRef = " & cbFirma.SelectedValue & " AND " & _
+                dvKOM_E.RowFilter = "KulRef = " & cbKulRef.SelectedValue & " AND FirmaRef = " & cbFirma.SelectedValue & " AND " & _
                                 "Varmi = 2"
             Else
-                dvKOM_E.RowFilter = "FirmaRef = 0 AND " & _
+                dvKOM_E.RowFilter = "KulRef = " & cbKulRef.SelectedValue & " AND FirmaRef = 0 AND " & _
                                     "Varmi = 2"
             End If
 
@@ -807,7 +807,7 @@ Public Class frmKulOnayTanim
                 drYA("OnayAlanAd") = dvKOM_E.Item(0)("OnayAlanAd")
                 drYA("OnayIslemRef") = dvKOM_E.Item(0)("OnayIslemRef")
                 drYA("OnayIslemAd") = dvKOM_E.Item(0)("OnayIslemAd")
-                drYA("OnayLimit") = n2d(txtOnayLimit.Text)
+                drYA("OnayLimit") = OLimit
                 drYA("OnaySeviyeRef") = cbOnaySeviye.SelectedValue
                 drYA("OnaySeviyeAd") = cbOnaySeviye.Text
                 drYA("Isaretli") = 0
