@@ -311,6 +311,7 @@ Public Class frmKullaniciGiris
 
         cnnMain.ConnectionString = cnnStr
         cnnMain.Open()
+        Try
         comMain.CommandType = CommandType.Text
         comMain.Connection = cnnMain
 
@@ -347,9 +348,11 @@ Public Class frmKullaniciGiris
             comMain.ExecuteNonQuery()
         End If
 
+        Finally
         comMain.Dispose()
         cnnMain.Close()
         cnnMain = Nothing
+        End Try
 
 
         If logKayit Then
@@ -528,7 +531,7 @@ Public Class frmKullaniciGiris
                     kulDegisti = True
                 End If
             End If
-            If Not kulDegisti Then drMain.Close()
+            drMain.Close()
         End If
 
         Try
