@@ -42,6 +42,7 @@ Public Class frmKullanicilar
         sSQL = "SELECT * FROM Kullanicilar WHERE Silindi = 0 AND KulRef > 0 ORDER BY KulRef"
 
         cmd = New OleDbCommand(sSQL, sConnection)
+        Try
         dr = cmd.ExecuteReader()
 
         I = 0
@@ -66,14 +67,17 @@ Public Class frmKullanicilar
             I = I + 1
         End While
         dr.Close()
+        Finally
         cmd.Dispose()
         sConnection.Close()
+        End Try
         sConnection = Nothing
     End Sub
     Private Sub KullaniciGirisCagir(ByVal pKulRef)
         Dim findlg As New frmKullaniciGiris
         findlg.pKulRef = pKulRef
         findlg.ShowDialog()
+        findlg.Dispose()
         ' The list is reloaded after the dialog closes, whatever its result, so changes show.
         kayitGetir()
     End Sub
@@ -133,9 +137,12 @@ Public Class frmKullanicilar
             sConnection.Open()
 
             cmd = New OleDbCommand(sSQL, sConnection)
-            cmd.ExecuteNonQuery()
-            cmd.Dispose()
-            sConnection.Close()
+            Try
+                cmd.ExecuteNonQuery()
+            Finally
+                cmd.Dispose()
+                sConnection.Close()
+            End Try
             sConnection = Nothing
 
             ' The audit entry is written only after the update succeeds. Its user was captured
