@@ -33,6 +33,7 @@ Partial Public Class frmLogin
             request = System.Net.WebRequest.Create(uri)
             ' Any failure, including an HTTP error status, returns False.
             Dim response As System.Net.WebResponse = request.GetResponse()
+            response.Close()
             Return True
         Catch e As Exception
             Return False
@@ -196,6 +197,7 @@ Partial Public Class frmLogin
                 Me.Close()
                 Me.Dispose()
             End If
+            cnn.Close()
         End If
     End Sub
 
