@@ -38,6 +38,7 @@ Public Class frmLogs
 
         cn.ConnectionString = cnnStr
         cn.Open()
+        Try
 
         ' Deleted users stay listed with a "(Pasif)" suffix. ORDER BY repeats the same expression
         ' so the sort follows the shown text.
@@ -59,6 +60,9 @@ Public Class frmLogs
         dr("KulAdYeni") = ""
         ds.Tables("Kullanicilar").Rows.Add(dr)
         da.Fill(ds.Tables("Kullanicilar"))
+        Finally
+            cn.Dispose()
+        End Try
 
         cbKulRef.DisplayMember = "KulAdYeni"
         cbKulRef.ValueMember = "KulRef"
@@ -91,6 +95,7 @@ Public Class frmLogs
 
         cn.ConnectionString = cnnStr
         cn.Open()
+        Try
 
         Sql = "SELECT LogIslemRef, LogIslemAd FROM LogIslemTipleri"
         ds.Tables.Add("LogIsleTip")
@@ -103,6 +108,9 @@ Public Class frmLogs
         dr("LogIslemAd") = ""
         ds.Tables("LogIsleTip").Rows.Add(dr)
         da.Fill(ds.Tables("LogIsleTip"))
+        Finally
+            cn.Dispose()
+        End Try
 
         cbLogIslemTip.DisplayMember = "LogIslemAd"
         cbLogIslemTip.ValueMember = "LogIslemRef"
@@ -122,6 +130,7 @@ Public Class frmLogs
 
         cn.ConnectionString = cnnStr
         cn.Open()
+        Try
 
         If kulAdminMi(AKulRef) = True Then
             Sql = "SELECT LogTabloRef, LogTabloAd FROM LogTablolari"
@@ -152,6 +161,9 @@ Public Class frmLogs
         End If
 
         da.Fill(ds.Tables("LogTablolari"))
+        Finally
+            cn.Dispose()
+        End Try
 
         cbIslemYeri.DisplayMember = "LogTabloAd"
         cbIslemYeri.ValueMember = "LogTabloRef"
