@@ -127,6 +127,18 @@ Public Class frmMailGonder
         End Try
     End Sub
 
+    Private Sub frmMailGonder_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Try
+            rMail = Nothing
+            If rSession IsNot Nothing Then
+                If rSession.LoggedOn Then rSession.Logoff()
+                rSession = Nothing
+            End If
+        Catch ex As Exception
+            LogManager.Log(Me.Name, ex.ToString)
+        End Try
+    End Sub
+
 
     Private Sub txtTo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTo.DoubleClick
         If (kulAdVer(AKulRef)) = "Sistem" Then txtTo.ReadOnly = False

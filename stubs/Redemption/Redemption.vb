@@ -17,6 +17,10 @@ Namespace Redemption
             _LoggedOn = True
         End Sub
 
+        Public Sub Logoff()
+            _LoggedOn = False
+        End Sub
+
         Public Function GetDefaultFolder(ByVal FolderType As rdoDefaultFolders) As RDOFolder
             Dim yol As String = Environment.GetEnvironmentVariable("MAIL_OUTBOX")
             If String.IsNullOrEmpty(yol) Then yol = Path.Combine(Path.GetTempPath(), "outbox")
