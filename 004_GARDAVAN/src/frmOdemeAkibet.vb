@@ -103,9 +103,11 @@ Public Class frmOdemeAkibet
 
         Dim dsDosya As New DataSet
         Dim rowNo As Integer
+        Dim oFileReader As System.IO.StreamReader = Nothing
 
         tmpCnn.ConnectionString = cnnStr
         tmpCnn.Open()
+        Try
 
         scm = New OleDbCommand("DELETE * FROM ODEME_AKIBET", tmpCnn)
         scm.ExecuteNonQuery()
@@ -116,7 +118,7 @@ Public Class frmOdemeAkibet
         tmpCmd.Fill(dsDosya, "OdemeAkibet")
 
         ' Encoding.Default reads the file with the machine's ANSI code page.
-        Dim oFileReader As System.IO.StreamReader = New System.IO.StreamReader(pDosya, System.Text.Encoding.Default)
+        oFileReader = New System.IO.StreamReader(pDosya, System.Text.Encoding.Default)
         Dim tmp As String
 
         While oFileReader.Peek() >= 0
@@ -164,7 +166,10 @@ Public Class frmOdemeAkibet
 
         scb.Dispose()
         scm.Dispose()
-        tmpCnn.Close()
+        Finally
+            If oFileReader IsNot Nothing Then oFileReader.Close()
+            tmpCnn.Close()
+        End Try
         tmpCnn = Nothing
     End Sub
 
@@ -181,6 +186,7 @@ Public Class frmOdemeAkibet
         tmpCmd = New OleDbCommand("SELECT * FROM ODEME_AKIBET_Source", tmpCnn)
         tmpDR = tmpCmd.ExecuteReader
 
+        Try
         While tmpDR.Read
 
             If tmpDR.Item("D_IslemTarihi").ToString = "" Then
@@ -219,6 +225,10 @@ Public Class frmOdemeAkibet
 
             rowNo = rowNo + 1
         End While
+        Finally
+            tmpDR.Close()
+            tmpCnn.Close()
+        End Try
 
     End Sub
     ''' <summary>
