@@ -111,6 +111,7 @@ Public Class frmOdemeDetaylar
         fSaticiAra.pDurum = pDurum
         ' The dialog is modal, so this method returns only after it is closed.
         fSaticiAra.ShowDialog()
+        fSaticiAra.Dispose()
     End Sub
 
     Private Sub saticiAra_Code(ByVal pCode As String)
@@ -120,6 +121,7 @@ Public Class frmOdemeDetaylar
         Dim rdr As OleDb.OleDbDataReader
 
         cnnOle.ConnectionString = cnnStr
+        Try
         cnnOle.Open()
 
         '' Ara
@@ -176,8 +178,11 @@ Public Class frmOdemeDetaylar
 
         End Select
 
-        cmmOle.Dispose()
+        Finally
+        If rdr IsNot Nothing Then rdr.Close()
+        If cmmOle IsNot Nothing Then cmmOle.Dispose()
         cnnOle.Close()
+        End Try
         cnnOle = Nothing
 
     End Sub
@@ -263,6 +268,7 @@ Public Class frmOdemeDetaylar
 
         '' Ayar Sorgula
         cnnOle.ConnectionString = cnnStr
+        Try
         cnnOle.Open()
 
         '' Datset i temizle // Load yapıldığında boş doldurmayacağız, filtrelenen bilgileri dolduracağız.
@@ -401,8 +407,10 @@ Public Class frmOdemeDetaylar
 
         End With
 
-        OleDbA.Dispose()
+        Finally
+        If OleDbA IsNot Nothing Then OleDbA.Dispose()
         cnnOle.Close()
+        End Try
         cnnOle = Nothing
 
     End Sub
