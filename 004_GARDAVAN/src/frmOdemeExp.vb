@@ -110,6 +110,7 @@ Public Class frmOdemeExp
 
             cnnOle.ConnectionString = cnnStr
             cnnOle.Open()
+            Try
             dtpOle = New OleDb.OleDbDataAdapter(strSql, cnnOle)
             dtpOle.Fill(dm2, "OdemeExp")
 
@@ -118,6 +119,7 @@ Public Class frmOdemeExp
                     MessageBox.Show("Şeçtiğiniz kriterde hiç kayıt bulunamadı", "WELVETO İLETİ - BİLGİ", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
                     Dim swF As New System.IO.StreamWriter(path, False, System.Text.Encoding.Default)
+                    Try
                     If rbDelim.Checked Then
                         For indis = 0 To .Rows.Count - 1
                             dr = .Rows(indis)
@@ -193,7 +195,9 @@ Public Class frmOdemeExp
                     End If
                     ' Closed before logging, so audit entries are written only after the whole
                     ' file. An error while writing leaves nothing logged.
-                    swF.Close()
+                    Finally
+                        swF.Close()
+                    End Try
                     cls_Log.KulRef = AKulRef
                     cls_Log.IslemTip = 11
                     ' Writes one Odeme entry per payment and one OdemeDetay entry per row.
@@ -221,7 +225,9 @@ Public Class frmOdemeExp
             dm2.Dispose()
             dtpOle.Dispose()
 
-            cnnOle.Close()
+            Finally
+                cnnOle.Close()
+            End Try
             cnnOle = Nothing
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : btnDosya_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -335,6 +341,7 @@ Public Class frmOdemeExp
             dv1 = New DataView
             cnnOle.ConnectionString = cnnStr
             cnnOle.Open()
+            Try
             ' The master query decides the voucher count: one per payment, one per payment and
             ' supplier code, or one per detail row. DISTINCT also covers OdemeTarih and Aciklama,
             ' so a payment gives one voucher per distinct pair of those.
@@ -362,6 +369,7 @@ Public Class frmOdemeExp
                     dtpOle = New OleDb.OleDbDataAdapter(strSql, cnnOle)
                     dtpOle.Fill(dm1, "OdemeExp_Dt")
                     Dim swF As New System.IO.StreamWriter(path, False, System.Text.Encoding.Default)
+                    Try
 
                     ' The bytes come from Encoding.Default, the machine's ANSI code page.
                     ' Non-ASCII text matches the declared ISO-8859-9 only where that code page
@@ -376,7 +384,7 @@ Public Class frmOdemeExp
                             swF.WriteLine("<DATE>" & Format(drR("OdemeTarih"), "Short Date") & "</DATE>" & vbLf)
                             swF.WriteLine("<TYPE>4</TYPE>" & vbLf)
                             swF.WriteLine("<SIGN>1</SIGN>" & vbLf)
-                            swF.WriteLine("<NOTES1>" & fnc_Leftim(drR("Aciklama").ToString, 51) & "</NOTES1>" & vbLf)
+                            swF.WriteLine("<NOTES1>" & System.Security.SecurityElement.Escape(fnc_Leftim(drR("Aciklama").ToString, 51)) & "</NOTES1>" & vbLf)
                             dv1.Table = dm1.Tables("OdemeExp_Dt")
                             If rbFis1.Checked Then
                                 ' Each filter uses the grouping key of the master query, so a
@@ -397,7 +405,7 @@ Public Class frmOdemeExp
                                 swF.WriteLine("<ARP_CODE>" & fnc_Leftim(dv1(indis2)("SaticiCode").ToString, 17) & "</ARP_CODE>" & vbLf)
                                 swF.WriteLine("<GL_CODE1>" & fnc_Leftim(dv1(indis2)("Referans").ToString, 25) & "</GL_CODE1>" & vbLf)
                                 swF.WriteLine("<GL_CODE2>" & fnc_Leftim(ptsRef, 25) & "</GL_CODE2>" & vbLf)
-                                swF.WriteLine("<DESCRIPTION>" & fnc_Leftim(dv1(indis2)("SatirAciklama").ToString, 51) & "</DESCRIPTION>" & vbLf)
+                                swF.WriteLine("<DESCRIPTION>" & System.Security.SecurityElement.Escape(fnc_Leftim(dv1(indis2)("SatirAciklama").ToString, 51)) & "</DESCRIPTION>" & vbLf)
                                 ' ToString follows the current culture, so under a comma-decimal
                                 ' culture 1234,50 is written as 1234.50.
                                 swF.WriteLine("<CREDIT>" & Replace(dv1(indis2)("TutarDty").ToString, ",", ".") & "</CREDIT>" & vbLf)
@@ -449,6 +457,9 @@ Public Class frmOdemeExp
                         End With
                         MessageBox.Show("Dosyanız aşağıdaki adreste oluşturulmuştur." & vbCr & path, "WELVETO İLETİ - BİLGİ", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End With
+                    Finally
+                        swF.Close()
+                    End Try
 
                 End If
             End With
@@ -466,7 +477,9 @@ Public Class frmOdemeExp
             End Try
             dm2.Dispose()
             dm1.Dispose()
-            cnnOle.Close()
+            Finally
+                cnnOle.Close()
+            End Try
             cnnOle = Nothing
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : btnDosyaXml_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
