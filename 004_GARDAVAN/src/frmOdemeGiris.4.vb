@@ -211,6 +211,8 @@ LblCik:
         cLog.RefNoAd = "OdemeRef"
 
         cnn.ConnectionString = cnnStr
+        Dim xIslemTip As Integer
+        Try
         cnn.Open()
 
         cmd.Connection = cnn
@@ -220,7 +222,6 @@ LblCik:
         ' only when it is True.
         degistiMi = odemeDegistiMi()
 
-        Dim xIslemTip As Integer
         ' An OdemeRef of 0 means the header is not saved yet, so a new number is taken and a row
         ' is inserted.
         If n2l(txtOdemeRef.Text) = 0 Then
@@ -289,8 +290,10 @@ LblCik:
             cmd.Parameters.AddWithValue("@OdemeRef", pOdemeRef)
             cmd.ExecuteNonQuery()
         End If
+        Finally
         cmd.Dispose()
         cnn.Dispose()
+        End Try
         cLog.RefNo = pOdemeRef
 
         ' Writing the number back makes the next save update this row instead of inserting
