@@ -90,11 +90,12 @@ Partial Public Class frmOdemeGiris
                 k.CommandText = sorgu
                 k.ExecuteNonQuery()
                 ' The key is written back only after the command succeeds, so the approval and log
-                ' steps below use the stored OdemeDetayRef. A failed row only shows a message and
-                ' the loop goes on with the next line.
+                ' steps below use the stored OdemeDetayRef. A failed row shows a message, is left
+                ' out of the approval and log steps, and the loop goes on with the next line.
                 dv.Item(i).Item("OdemeDetayRef") = ylgno
             Catch ex As Exception
                 MessageBox.Show(ylgno & " Detay referanslı kayıt veritabanına yazılırken hata oluştu", "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                dv.Item(i).Item("yenimi") = DBNull.Value
             End Try
         Next
         k.Dispose()
