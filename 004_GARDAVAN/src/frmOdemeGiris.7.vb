@@ -250,6 +250,9 @@ Partial Public Class frmOdemeGiris
                             "Hata oluştu" + vbCr + _
                             ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.Error)
+            If dscmd IsNot Nothing Then dscmd.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
+            If cnn IsNot Nothing Then cnn.Close()
             Exit Sub
         End Try
     End Sub
@@ -280,6 +283,7 @@ Partial Public Class frmOdemeGiris
             cnn = New OleDbConnection
             cnn.ConnectionString = cnnStr
             cnn.Open()
+            Try
 
             ' OdemeRpt is emptied on every run, so after the insert it holds exactly one row: the
             ' payment being listed.
@@ -293,8 +297,10 @@ Partial Public Class frmOdemeGiris
             dscmd.CommandText = sTmp
             dscmd.ExecuteNonQuery()
 
-            dscmd.Dispose()
-            cnn.Close()
+            Finally
+                If dscmd IsNot Nothing Then dscmd.Dispose()
+                cnn.Close()
+            End Try
             cnn = Nothing
 
             DT_DOSYA_DOC = parametreVer(AFirmaRef, "DT_DOSYA_DOC")
