@@ -300,6 +300,7 @@ Public Class frmOdeme_Delimited
 
         'Dosyadan okunacak ve Odeme DataTable'ı içine yazılacak
         Dim sStrm As New StreamReader(txtDosya.Text, System.Text.Encoding.Default)
+        Try
         Do While sStrm.Peek >= 0
             Dim sRead As String = sStrm.ReadLine
             Dim kolon() As String = Split(sRead, ayirac)
@@ -349,7 +350,9 @@ Public Class frmOdeme_Delimited
             sd = sd + 1
         Loop
 
-        sStrm.Close()
+        Finally
+            sStrm.Close()
+        End Try
         sStrm = Nothing
     End Sub
     'Dosyadan okunacak odemeleri içine yazılacak datatable'ea sistem tarafında kullanılacak alanlar eklenecek
@@ -361,7 +364,7 @@ Public Class frmOdeme_Delimited
         Dim lp As Integer
         Dim ex As Exception
 
-        sSQL = "SELECT * FROM SablonTemp WHERE SablonYeri = " & 0 & " AND Zorunlu_Sistem = 1"
+        sSQL = "SELECT * FROM SablonTemp WHERE SablonYeri = " & 0 & " AND Zorunlu_Sistem = 1" & " ORDER BY SiraNo"
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
@@ -660,10 +663,10 @@ Public Class frmOdeme_Delimited
                 sXX = sXX & "7: " & DateTime.Now.ToString("dd.MM.yyyy hh:mm:ss:fff") + " -"
                 Try
                     sVergiNo = .Rows(ix).Item("VergiNo").ToString
-                    ' Val drops leading zeros, so "0123456789" becomes 123456789, has nine digits
-                    ' and marks the row. An empty value passes and a missing column is ignored.
-                    ' The next step applies the same rule to TCKimlikNo with 11 digits.
-                    If Not sVergiNo = "" And Not Val(sVergiNo).ToString.Length = 10 Then
+                    ' Val drops leading zeros, so the value is also compared with its ten-digit
+                    ' zero-padded form and "0123456789" passes. An empty value passes and a missing
+                    ' column is ignored. The next step checks TCKimlikNo for 11 digits.
+                    If Not sVergiNo = "" And Not Val(sVergiNo).ToString.Length = 10 And Not Val(sVergiNo).ToString("0000000000") = sVergiNo Then
                         bHata = True
                     End If
                 Catch ex As Exception
@@ -868,8 +871,8 @@ Public Class frmOdeme_Delimited
     ''' Stores every row not marked Hata, and also skips rows that would need a new supplier or
     ''' account when the matching check box is cleared. Each row adds a missing supplier, then a
     ''' missing account, then the payment detail, each with an optional approval entry and a log
-    ''' row. One Odeme header with the count and total comes last. Statements run one at a time on
-    ''' one connection without a transaction, so rows written before a failure stay in place.
+    ''' row. One Odeme header with the count and total comes last. Statements run in one
+    ''' transaction, so a failure stores nothing and the file's rows are read again.
     ''' </summary>
     Private Sub odemeAktar()
         Dim cnn As New OleDbConnection
@@ -890,6 +893,10 @@ Public Class frmOdeme_Delimited
         cnn.Open()
         cmd.CommandType = CommandType.Text
         cmd.Connection = cnn
+        Dim trn As OleDbTransaction = Nothing
+        Try
+        trn = cnn.BeginTransaction()
+        cmd.Transaction = trn
         lOdemeRef = 0
         lOdmDtyRef = 0
         lStcRef = 0
@@ -900,11 +907,6 @@ Public Class frmOdeme_Delimited
 
         With dsOdm.Tables("Odeme")
             For rw = 0 To .Rows.Count - 1
-                ' The header date is the last non-empty OdemeTarih among all rows, taken before
-                ' the error check, so error rows can supply it.
-                If Not (IsNothing(.Rows(rw).Item("OdemeTarih")) Or IsDBNull(.Rows(rw).Item("OdemeTarih"))) Then
-                    dOdemeTarih = .Rows(rw).Item("OdemeTarih")
-                End If
                 ' Hata is Boolean, so kRes becomes -1 for an error row and 0 otherwise. The Not
                 ' kRes test below is bitwise, so it works as a skip test only while kRes holds 0
                 ' or -1. Not 0 = -1 stores the row and Not -1 = 0 skips it, but Not 1 = -2 would
@@ -915,7 +917,12 @@ Public Class frmOdeme_Delimited
                 If lStcRef = 0 And Not chkSatici.Checked Then kRes = -1 'hata
 
                 If lStcHspRef = 0 And Not chkSaticiHesap.Checked Then kRes = -1 'hata
+                If .Rows(rw).Item("OdemeDetayRef").ToString <> "" Then kRes = -1
                 If Not kRes Then
+                    ' The header date is the last non-empty OdemeTarih among the stored rows.
+                    If Not (IsNothing(.Rows(rw).Item("OdemeTarih")) Or IsDBNull(.Rows(rw).Item("OdemeTarih"))) Then
+                        dOdemeTarih = .Rows(rw).Item("OdemeTarih")
+                    End If
 
                     If lStcRef = 0 Then
                         ' Values are positional and must stay aligned with the 20 names in the
@@ -1026,11 +1033,12 @@ Public Class frmOdeme_Delimited
                         sSQL = sSQL & " IbanNo, Hesap, DovizRef, KulRef, Onay, Silindi, Aciklama )"
 
                         cmd.CommandText = sSQL & " VALUES (" & sKolonVal & ")"
-                        ' A failed account insert is ignored. The approval entry, log row and
-                        ' HesapRef update below still run.
+                        ' A failed account insert is passed on, so the approval entry, log row and
+                        ' HesapRef update below do not run.
                         Try
                             cmd.ExecuteNonQuery()
                         Catch ex As Exception
+                            Throw
                         End Try
 
                         If kRes > 0 Then
@@ -1171,8 +1179,18 @@ Public Class frmOdeme_Delimited
             dsOdm_NoUpd(lOdemeRef)
         End If
 
-        cmd.Dispose()
-        cnn.Close()
+        trn.Commit()
+        Catch
+            If trn IsNot Nothing Then trn.Rollback()
+            dsOdm_Yarat()
+            dsOdm_Doldur()
+            dsOdm_AlanEkle()
+            dsOdm_Kontrol()
+            Throw
+        Finally
+            cmd.Dispose()
+            cnn.Close()
+        End Try
         cnn = Nothing
     End Sub
 
@@ -1304,9 +1322,9 @@ Public Class frmOdeme_Delimited
                 End If
 
                 ' The separator is the fifth column of the Sablon row, taken by position from
-                ' SELECT *, so column order in Sablon matters. A blank value falls back to ";".
+                ' SELECT *, so column order in Sablon matters. An empty value falls back to ";".
                 ayirac = CType(cbSablon.SelectedItem, DataRowView).Row(4).ToString
-                If ayirac.Trim = "" Then ayirac = ";"
+                If ayirac = "" Then ayirac = ";"
 
                 If ayirac = vbTab Then
                     rbTab.Checked = True
@@ -1320,8 +1338,8 @@ Public Class frmOdeme_Delimited
                 Else
                     rbTab.Checked = False
                     rbBosluk.Checked = False
-                    rbDiger.Checked = True
                     txtDiger.Text = ayirac
+                    rbDiger.Checked = True
                 End If
 
                 ' Without a file, choosing a template only sets the separator.
