@@ -170,6 +170,7 @@ Public Class frmOdeme_Fixed
         i = 0
         cc = 0
         Dim fs As New StreamReader(file_path, System.Text.Encoding.Default)
+        Try
         While fs.Peek >= 0
             FileString = fs.ReadLine
             rw = dsOdm.Tables("Odeme").NewRow
@@ -215,7 +216,9 @@ Public Class frmOdeme_Fixed
             dsOdm.Tables("Odeme").Rows.Add(rw)
             i = i + 1
         End While
+        Finally
         fs.Close()
+        End Try
         fs = Nothing
     End Sub
 
@@ -617,16 +620,18 @@ PasGec1:
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
+        Dim trn As OleDb.OleDbTransaction = Nothing
+        Try
+        trn = cnn.BeginTransaction()
 
         cmd = New OleDb.OleDbCommand
         cmd.CommandType = CommandType.Text
         cmd.Connection = cnn
+        cmd.Transaction = trn
 
         With dsOdm.Tables("Odeme")
             For j = 0 To .Rows.Count - 1
-                ''tarih kontrol
-                If Not (IsNothing(.Rows(j)("OdemeTarih")) Or IsDBNull(.Rows(j)("OdemeTarih"))) Then oTar = .Rows(j)("OdemeTarih")
-                ''tarih kontrol ends
+                If Not .Rows(j)("OdemeDetayRef").ToString = "" Then GoTo ONCE_AKTAR
                 ''hata kontrolu
                 tmpInt = .Rows(j)("Hata")
                 SatRef = Utility.n2l(.Rows(j)("SaticiRef"))
@@ -635,6 +640,9 @@ PasGec1:
                 If SatRef = 0 And chkSatici.Checked = False Then tmpInt = -1
                 If SatHspRef = 0 And chkSaticiHesap.Checked = False Then tmpInt = -1
                 If Not tmpInt = 0 Then GoTo ONCE_AKTAR
+                ''tarih kontrol
+                If Not (IsNothing(.Rows(j)("OdemeTarih")) Or IsDBNull(.Rows(j)("OdemeTarih"))) Then oTar = .Rows(j)("OdemeTarih")
+                ''tarih kontrol ends
 
                 If SatRef = 0 Then
                     SatRef = Utility.SonnumVer("Satici")
@@ -718,6 +726,7 @@ PasGec1:
                     Try
                         cmd.ExecuteNonQuery()
                     Catch ex As Exception
+                        Throw
                     End Try
 
                     If itil > 0 Then
@@ -839,8 +848,18 @@ ONCE_AKTAR:
             dsOdm_NoUpd(OdmRef)
         End If
 
+        trn.Commit()
         cmd.Dispose()
+        Catch
+            If trn IsNot Nothing Then trn.Rollback()
+            dsOdm_Yarat()
+            dsOdm_Doldur()
+            dsOdm_AlanEkle()
+            dsOdm_Kontrol()
+            Throw
+        Finally
         cnn.Close()
+        End Try
         cnn = Nothing
     End Sub
 
