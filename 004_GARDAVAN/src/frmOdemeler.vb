@@ -112,6 +112,7 @@ Public Class frmOdemeler
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
+        Try
         ' Clearing here keeps list index i equal to row index i, which the Items(i) calls below
         ' rely on.
         lvOdeme.Items.Clear()
@@ -179,8 +180,10 @@ Public Class frmOdemeler
         End With
 
         cmd.Dispose()
-        cnn.Close()
-        cnn = Nothing
+        Finally
+            cnn.Close()
+            cnn = Nothing
+        End Try
 
 
     End Sub
