@@ -129,10 +129,11 @@ Partial Public Class frmOnayHrk
                 lvSatici.Items(RowCount).Checked = True
                 ' This remembers the latest level header, so detail rows below can uncheck it.
                 xSevSy = RowCount
+                iIslem = -1
                 RowCount = RowCount + 1
             End If
-            ' An operation header row is added only when OnayIslemRef differs from the previous
-            ' row's. Its record column is "0".
+            ' An operation header row is added when OnayIslemRef differs from the previous
+            ' row's or a new level starts. Its record column is "0".
             If iIslem <> dv(sy)("OnayIslemRef") Then
                 lvSatici.Items.Add("      " & dv(sy)("OnayIslemAd"))
                 lvSatici.Items(RowCount).SubItems.Add(dv(sy)("OnaySeviyeRef"))
@@ -225,6 +226,7 @@ Partial Public Class frmOnayHrk
                 lvHesap.Items(RowCount).ForeColor = Color.Black
                 lvHesap.Items(RowCount).Checked = True
                 xSevSy = RowCount
+                iIslem = -1
                 RowCount = RowCount + 1
             End If
             If iIslem <> dv(sy)("OnayIslemRef") Then
