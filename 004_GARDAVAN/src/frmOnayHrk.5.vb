@@ -66,6 +66,7 @@ Partial Public Class frmOnayHrk
                 ' These keep the indexes of the current level and operation header rows, so their
                 ' records can uncheck them further down.
                 kI_Sira = z
+                iOnyIslm = -1
                 z = z + 1
             End If
 
@@ -90,9 +91,9 @@ Partial Public Class frmOnayHrk
                 lvOdeme.Items(z).ForeColor = System.Drawing.Color.Black
                 lvOdeme.Items(z).Checked = True
 
-                ' Only a change of OnayIslemRef adds an operation row. If the level changes but
-                ' the operation ref matches the previous row, no operation row is added, and
-                ' kO_Sira still points at the earlier one.
+                ' A change of OnayIslemRef adds an operation row. A new level resets the
+                ' operation tracker, so each level opens its own operation row and kO_Sira
+                ' points at it.
                 kO_Sira = z
                 z = z + 1
             End If
@@ -195,6 +196,7 @@ Partial Public Class frmOnayHrk
                 lvDetay.Items(z).Checked = True
 
                 kI_Sira = z
+                iOnyIslm = -1
                 z = z + 1
             End If
 
