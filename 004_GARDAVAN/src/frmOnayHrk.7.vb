@@ -42,6 +42,7 @@ Partial Public Class frmOnayHrk
 
         ' With nothing checked the loop does not run, and an empty transaction is committed with a
         ' True result.
+        Try
         For i As Integer = 0 To vDvw.Count - 1
             If vDvw(i)("Isaretli") = 1 Then
 
@@ -295,6 +296,16 @@ Partial Public Class frmOnayHrk
             End If
 
         Next i
+        Catch ex As Exception
+            dbTrans.Rollback()
+            MessageBox.Show("Hata Yeri : frmOnayHrk" & vbCr & "Hata fonksiyonu : kaydet()" & vbCr & "Hata Oluştu" & _
+                            vbCr & ex.Message.ToString, "BANKA İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            dbcomm.Dispose()
+            dbconn.Close()
+            dbconn = Nothing
+            kaydet = False
+            Exit Function
+        End Try
 
         ' The commit is reached only after every checked row has succeeded.
         dbTrans.Commit()
