@@ -246,9 +246,6 @@ Public Class frmParametre
             dta.Update(dsFrmPrm.Tables("FirmaPrm"))
 
             myTran.Commit()
-
-            'transfer parametreleri kaydedilir
-            kaydetTR()
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : frmParametre" & Chr(13) & _
                             "Hata fonksiyonu : kaydet()" & Chr(13) & _
@@ -256,6 +253,7 @@ Public Class frmParametre
                             ex.Message.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, _
                             MessageBoxIcon.Error)
             myTran.Rollback()
+            Throw
         Finally
             dsFrmPrm.Dispose()
             cb.Dispose()
@@ -263,6 +261,9 @@ Public Class frmParametre
             myconnect.Close()
             myconnect = Nothing
         End Try
+
+        'transfer parametreleri kaydedilir
+        kaydetTR()
     End Sub
 
     Private Sub kaydetTR()   'transfer parametreleri
@@ -320,6 +321,7 @@ Public Class frmParametre
                             "Hata oluştu" & Chr(13) & _
                             ex.Message.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, _
                             MessageBoxIcon.Error)
+            Throw
         Finally
             ds.Dispose()
             cb.Dispose()
@@ -633,9 +635,9 @@ L1:
         Try
             Dim dlg As New OpenFileDialog
             If txtVeriTabani.Text <> "" Then
-                dlg.InitialDirectory = txtVeriTabani.Text
+                dlg.InitialDirectory = System.IO.Path.GetDirectoryName(txtVeriTabani.Text)
             Else
-                dlg.InitialDirectory = Application.ExecutablePath
+                dlg.InitialDirectory = Application.StartupPath
             End If
 
             dlg.Filter = "(MS Access db Files *.mdb)|*.mdb"
@@ -725,12 +727,17 @@ L1:
                 sqlQ = sqlQ & " WHERE TlmImzaRef = " & CInt(pTlmImzaRef)
             End If
 
-            cmd = New OleDbCommand(sqlQ, myconnect)
-            ' OleDb binds "?" markers by position, not name. The short name must be added first
-            ' and the signature name second, to match both the INSERT and the UPDATE text.
-            cmd.Parameters.AddWithValue("?", txtTlmImzaKisaAd.Text)
-            cmd.Parameters.AddWithValue("?", txtAciklama.Text)
-            cmd.ExecuteNonQuery()
+            Try
+                cmd = New OleDbCommand(sqlQ, myconnect)
+                ' OleDb binds "?" markers by position, not name. The short name must be added first
+                ' and the signature name second, to match both the INSERT and the UPDATE text.
+                cmd.Parameters.AddWithValue("?", txtTlmImzaKisaAd.Text)
+                cmd.Parameters.AddWithValue("?", txtAciklama.Text)
+                cmd.ExecuteNonQuery()
+            Finally
+                If cmd IsNot Nothing Then cmd.Dispose()
+                myconnect.Dispose()
+            End Try
 
             'eklenen kaydın ref inin aktarılması
             txtTlmImzaRef.Text = CInt(pTlmImzaRef)
@@ -751,8 +758,6 @@ L1:
             ' This clears the fields and puts the button back to "Ekle", so the next save is an
             ' insert.
             btnYeniTlm_Click(btnYeniTlm, New System.EventArgs)
-            cmd.Dispose()
-            myconnect.Dispose()
         Catch ex As Exception
             MessageBox.Show("Hata Yeri: " & Me.Name & Chr(13) & _
                             "Hata fonksiyonu : btnKaydetTlm_Click()" & Chr(13) & _
@@ -775,8 +780,13 @@ L1:
 
                 cmdDelete = New OleDbCommand("DELETE * FROM TalimatImza WHERE TlmImzaRef = ?", _
                                         Myconnect)
-                cmdDelete.Parameters.AddWithValue("?", CInt(txtTlmImzaRef.Text))
-                cmdDelete.ExecuteNonQuery()
+                Try
+                    cmdDelete.Parameters.AddWithValue("?", CInt(txtTlmImzaRef.Text))
+                    cmdDelete.ExecuteNonQuery()
+                Finally
+                    cmdDelete.Dispose()
+                    Myconnect.Dispose()
+                End Try
                 ' The list row is removed by the index kept in Tag, not by ref. After
                 ' temizleTalimat, Tag is "0".
                 lvTalimat.Items.RemoveAt(CInt(n2d(txtTlmImzaRef.Tag)))
