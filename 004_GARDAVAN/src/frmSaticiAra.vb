@@ -39,6 +39,7 @@ Public Class frmSaticiAra
         lvSatici.Items.Clear()
         cnn.ConnectionString = cnnStr
         cnn.Open()
+        Try
 
         Select Case pDurum
             Case 1, 2, 3
@@ -88,10 +89,11 @@ Public Class frmSaticiAra
             strSql &= " AND (SaticiGrup.SaticiGrupRef = " & cbSaticiGrupRef.SelectedValue & ")"
         End If
 
-        ' Orders by select-list position, not by name. The clicked list column index plus one is
-        ' used, so clicking the Unvan column (index 2) gives "ORDER BY 3", the third selected
-        ' field.
-        strSql &= " ORDER BY " & pSira + 1
+        ' Orders by select-list position, not by name. The clicked list column index is mapped to
+        ' its field's position, so clicking the Unvan column (index 2) gives "ORDER BY 3", the
+        ' third selected field.
+        Dim sutunSira() As Integer = {1, 2, 3, 4, 8, 10, 5, 6}
+        strSql &= " ORDER BY " & sutunSira(pSira)
 
         If pSiraTip = True Then
             strSql &= " DESC"
@@ -152,8 +154,10 @@ Public Class frmSaticiAra
             Next
         End With
 
-        myAdp.Dispose()
-        cnn.Close()
+        Finally
+            If myAdp IsNot Nothing Then myAdp.Dispose()
+            cnn.Close()
+        End Try
         myAdp = Nothing : cnn = Nothing
     End Sub
 
