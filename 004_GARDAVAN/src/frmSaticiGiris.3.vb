@@ -304,6 +304,7 @@ Partial Public Class frmSaticiGiris
                 Return False
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "WELVETO İLETİ - UYARI", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         Finally
             stcCmd.Dispose()
