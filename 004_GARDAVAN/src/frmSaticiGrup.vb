@@ -67,7 +67,12 @@ Public Class frmSaticiGrup
             SQL = SQL & " ASC"
         End If
         adptr = New OleDbDataAdapter(SQL, cnn)
-        adptr.Fill(dst.Tables("SaticiGrup"))
+        Try
+            adptr.Fill(dst.Tables("SaticiGrup"))
+        Finally
+            adptr.Dispose()
+            cnn.Close()
+        End Try
 
         lvStcGrup.Items.Clear()
 
@@ -108,6 +113,7 @@ Public Class frmSaticiGrup
         Dim oCmd As OleDbCommand
         Dim op As String
         Dim lvItemIndx As Integer
+        Dim tr As OleDbTransaction = Nothing
         Dim oLog As New cls_Log
 
         oLog.TabloAd = "SaticiGrup"
@@ -117,19 +123,28 @@ Public Class frmSaticiGrup
         oLog.RefNo = CInt(txtSaticiGrupRef.Text)
         cnn.ConnectionString = cnnStr
         cnn.Open()
-        op = "UPDATE SaticiGrup SET Silindi = 1 WHERE SaticiGrupRef = ?"
-        oCmd = New OleDbCommand(op, cnn)
-        oCmd.Parameters.AddWithValue("?", CInt(txtSaticiGrupRef.Text))
-        oCmd.ExecuteNonQuery()
+        Try
+            tr = cnn.BeginTransaction()
+            op = "UPDATE SaticiGrup SET Silindi = 1 WHERE SaticiGrupRef = ?"
+            oCmd = New OleDbCommand(op, cnn)
+            oCmd.Transaction = tr
+            oCmd.Parameters.AddWithValue("?", CInt(txtSaticiGrupRef.Text))
+            oCmd.ExecuteNonQuery()
 
-        ' The command keeps its parameter, so this second statement reuses the same group ref. The
-        ' group is marked deleted before its sellers are unassigned.
-        op = "UPDATE Satici SET SaticiGrupRef = 0 WHERE SaticiGrupRef = ?"
-        oCmd.CommandText = op
-        oCmd.ExecuteNonQuery()
+            ' The command keeps its parameter, so this second statement reuses the same group ref. The
+            ' group is marked deleted before its sellers are unassigned.
+            op = "UPDATE Satici SET SaticiGrupRef = 0 WHERE SaticiGrupRef = ?"
+            oCmd.CommandText = op
+            oCmd.ExecuteNonQuery()
+            tr.Commit()
 
-        oCmd.Dispose()
-        cnn.Close()
+            oCmd.Dispose()
+        Catch
+            If tr IsNot Nothing Then tr.Rollback()
+            Throw
+        Finally
+            cnn.Close()
+        End Try
         cnn = Nothing
 
         lvItemIndx = lvStcGrupIndexbul(CInt(txtSaticiGrupRef.Text))
@@ -163,19 +178,21 @@ Public Class frmSaticiGrup
         oCmd = New OleDbCommand(SQL, cnn)
         oCmd.Parameters.AddWithValue("?", pGrpRef)
 
-        If n2l(oCmd.ExecuteScalar) > 0 Then
-            SQL = "Bu Satıcı Grubunu kullanan Satıcı kayıtları var." & vbCr
-            SQL = SQL & "Devam etmek istediğinizden emin misiniz?"
-            ' Button2 (No) is the default, so pressing Enter does not confirm.
-            cevap = MessageBox.Show(SQL, "WELVETO İLETİ - DİKKAT", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-            ' DialogResult.No and MsgBoxResult.No share the value 7, so this comparison works.
-            If cevap = MsgBoxResult.No Then
-                kontrol = False
+        Try
+            If n2l(oCmd.ExecuteScalar) > 0 Then
+                SQL = "Bu Satıcı Grubunu kullanan Satıcı kayıtları var." & vbCr
+                SQL = SQL & "Devam etmek istediğinizden emin misiniz?"
+                ' Button2 (No) is the default, so pressing Enter does not confirm.
+                cevap = MessageBox.Show(SQL, "WELVETO İLETİ - DİKKAT", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+                ' DialogResult.No and MsgBoxResult.No share the value 7, so this comparison works.
+                If cevap = MsgBoxResult.No Then
+                    kontrol = False
+                End If
             End If
-        End If
-
-        oCmd.Dispose()
-        cnn.Close()
+        Finally
+            oCmd.Dispose()
+            cnn.Close()
+        End Try
         cnn = Nothing
 
         Return kontrol
@@ -266,11 +283,11 @@ Public Class frmSaticiGrup
     End Sub
 
     Private Sub btnKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKaydet.Click
-        Dim cnn As OleDbConnection
+        Dim cnn As OleDbConnection = Nothing
         Dim SQL As String
         Dim oCmd As OleDbCommand
         Dim oLog As cls_Log
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
         Dim yenimi As Boolean
         Dim adEkle As Boolean = False
         Dim lvIndex As Integer
@@ -392,6 +409,9 @@ Public Class frmSaticiGrup
         Catch ex As Exception
             MessageBox.Show("Hata Yeri: " & Name & vbCr & "Hata fonksiyonu : btnKaydet_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogManager.Log(Name, ex.ToString, LogManager.LogType.Error)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
 
     End Sub
