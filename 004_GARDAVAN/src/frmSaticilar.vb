@@ -188,6 +188,7 @@ Public Class frmSaticilar
         cnn.ConnectionString = cnnStr
         cnn.Open()
         Dim satirRenk As Color
+        Try
 
         lvSatici.Items.Clear()
         ' The table carries the primary key from FillSchema, so Fill would merge into old rows.
@@ -265,9 +266,11 @@ Public Class frmSaticilar
         End With
 
         myAdapter.Dispose()
+        Finally
         cnn.Close()
 
         cnn = Nothing
+        End Try
     End Sub
 #End Region
 
