@@ -12,8 +12,9 @@ Public Class frmSifre
         Dim cnn As New OleDb.OleDbConnection
         cnn.ConnectionString = cnnStr
         cnn.Open()
-        Dim adp As OleDbDataAdapter
+        Dim adp As OleDbDataAdapter = Nothing
         Dim ds As New DataSet
+        Try
         ds.Tables.Add("Kullar")
 
         Dim dr As DataRow
@@ -38,10 +39,12 @@ Public Class frmSifre
         cbKulRef.ValueMember = "KulRef" ' Arkaplanda saklanacak datavalue adı verilir.
         cbKulRef.DataSource = ds.Tables("Kullar") ' Doldurulacak veri kaynağı verilir.
 
-        ds.Dispose()
-        adp.Dispose()
-        cnn.Close()
-        cnn = Nothing
+        Finally
+            ds.Dispose()
+            If adp IsNot Nothing Then adp.Dispose()
+            cnn.Close()
+            cnn = Nothing
+        End Try
     End Sub
     Private Sub temizle()
         cbKulRef.SelectedIndex = 0
