@@ -37,7 +37,7 @@ Public Class frmmail2WELVETO
 
             Mail1.FolderBrowserDialog1.SelectedPath = attach_path
             Mail1.OpenFileDialog1.FileName = attach_file
-            If Not Mail1.OpenFileDialog1.CheckFileExists Then
+            If Not System.IO.File.Exists(Mail1.txtFile.Text) Then
                 Mail1.txtFile.Text = ""
             End If
             ' The file dialog opens in the same folder the attachment was taken from.
@@ -62,7 +62,7 @@ Public Class frmmail2WELVETO
             If Not ondegerVer("TR_EMAIL_ODM") = "" Then
                 Mail1.txtTo.Text = Trim(str_mail_address)
             Else
-                ErrorProvider1.SetError(Mail1.btnSend, "Welveto mail adresi tanımlanmamış")
+                ErrorProvider1.SetError(btnMailGonder, "Welveto mail adresi tanımlanmamış")
                 Return False
             End If
             Mail1.txtCC.Text = str_mail_address_cc
@@ -74,7 +74,7 @@ Public Class frmmail2WELVETO
                 ' "C:\out\pay.txt".
                 Mail1.txtFile.Text = attach_path & "\" & attach_file
             Else
-                ErrorProvider1.SetError(Mail1.btnSend, "İletilecek dosya bulunamadı")
+                ErrorProvider1.SetError(btnMailGonder, "İletilecek dosya bulunamadı")
                 Return False
             End If
             ' An empty subject or body falls back to fixed text, so the mail never goes out blank.
