@@ -66,6 +66,8 @@ Public Class frmsFtp
             End Select
 
         Loop
+        dr.Close()
+        baglanti.Close()
 
     End Sub
 
@@ -270,6 +272,9 @@ Public Class frmsFtp
         Try
             ErrorProvider1.Dispose()
 
+            If Not IsNothing(objFtp) Then
+                objFtp.Dispose()
+            End If
             objFtp = New Rebex.Net.Sftp()
             ' The timeout is in milliseconds, i.e. 10 seconds.
             objFtp.Timeout = 10000
