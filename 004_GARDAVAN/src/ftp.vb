@@ -172,9 +172,10 @@ Public Class ftp
             ' previous listing.
             items = clsFTP.GetDirectoryList(FTimeout)
             RaiseEvent OnconnectionState(Me, New Connectargs(clsFTP.IsConnected))
+            RaiseEvent OnGetDirectory(Me, New GetFileargs(True))
         Catch ex As FtpErrorException
             RaiseEvent OnTcpEvent(Me, New Args(ex.Response.RawString.ToString))
-            RaiseEvent OnconnectionState(Me, New Connectargs(False))
+            RaiseEvent OnGetDirectory(Me, New GetFileargs(False))
         Catch ex As Exception
             RaiseEvent OnTcpEvent(Me, New Args(ex.Message.ToString))
             RaiseEvent OnGetDirectory(Me, New GetFileargs(False))
