@@ -231,6 +231,7 @@ Public Class frmOdeme_Fixed
 
         str = "SELECT * FROM SablonTemp WHERE SablonYeri = " & 0
         str = str & " AND Zorunlu_Sistem = 1"
+        str = str & " ORDER BY SiraNo"
 
         cnn.ConnectionString = cnnStr
         cnn.Open()

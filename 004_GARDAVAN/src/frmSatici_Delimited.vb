@@ -48,7 +48,7 @@ Public Class frmSatici_Delimited
             cbSablon.SelectedIndex = 0
             ayirac = CType(cbSablon.SelectedItem, DataRowView).Row.Item(4).ToString
         End If
-        If ayirac.Trim = "" Then ayirac = ";"
+        If ayirac = "" Then ayirac = ";"
         If ayirac = vbTab Then
             rbTab.Checked = True
             rbDiger.Checked = False
@@ -61,8 +61,8 @@ Public Class frmSatici_Delimited
         Else
             rbTab.Checked = False
             rbBosluk.Checked = False
-            rbDiger.Checked = True
             txtDiger.Text = ayirac
+            rbDiger.Checked = True
         End If
 
         dta.Dispose()
@@ -187,7 +187,7 @@ Public Class frmSatici_Delimited
         Dim ds As New DataSet
         Dim K As Integer
 
-        Dim strSQL As String = "SELECT * FROM SablonTemp WHERE SablonYeri = " & cls_SablonYeri._Satici & " AND Zorunlu_Sistem = 1"
+        Dim strSQL As String = "SELECT * FROM SablonTemp WHERE SablonYeri = " & cls_SablonYeri._Satici & " AND Zorunlu_Sistem = 1" & " ORDER BY SiraNo"
 
         cnnlocal.ConnectionString = cnnStr
         cnnlocal.Open()
@@ -665,6 +665,7 @@ Public Class frmSatici_Delimited
 
         cmddb.CommandType = CommandType.Text
         cmddb.Connection = cnnlocal
+        Try
 
         With dsStc.Tables("Satici")
             For k = 0 To .Rows.Count - 1
@@ -882,6 +883,10 @@ Public Class frmSatici_Delimited
 
             Next
         End With
+        Finally
+            cmddb.Dispose()
+            cnnlocal.Close()
+        End Try
     End Function
 #End Region
 
@@ -946,7 +951,7 @@ Public Class frmSatici_Delimited
             End If
 
 
-            If ayirac.Trim = "" Then ayirac = ";"
+            If ayirac = "" Then ayirac = ";"
             If ayirac = vbTab Then
                 rbTab.Checked = True
                 rbDiger.Checked = False
@@ -959,8 +964,8 @@ Public Class frmSatici_Delimited
             Else
                 rbTab.Checked = False
                 rbBosluk.Checked = False
-                rbDiger.Checked = True
                 txtDiger.Text = ayirac
+                rbDiger.Checked = True
             End If
 
             If txtDosya.Text = "" Then Exit Sub

@@ -120,6 +120,7 @@ Public Class frmSatici_Fixed
         nCol = 0
 
         Dim sr As StreamReader = New StreamReader(file_path, System.Text.Encoding.Default)
+        Try
         While (sr.Peek() >= 0)
             metin = sr.ReadLine()
             dr = dsStc.Tables("Satici").NewRow()
@@ -157,7 +158,9 @@ Public Class frmSatici_Fixed
             dsStc.Tables("Satici").Rows.Add(dr)
             nRow = nRow + 1
         End While
+        Finally
         sr.Close()
+        End Try
         sr = Nothing
     End Sub
 
@@ -168,7 +171,7 @@ Public Class frmSatici_Fixed
         Dim ds As New DataSet
         Dim metin As String
 
-        metin = "SELECT * FROM SablonTemp WHERE SablonYeri = 1 AND Zorunlu_Sistem = 1"
+        metin = "SELECT * FROM SablonTemp WHERE SablonYeri = 1 AND Zorunlu_Sistem = 1" & " ORDER BY SiraNo"
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
@@ -674,6 +677,7 @@ Public Class frmSatici_Fixed
         cmm = New OleDb.OleDbCommand
         cmm.CommandType = CommandType.Text
         cmm.Connection = cnn
+        Try
 
         With dsStc.Tables("Satici")
             For i = 0 To .Rows.Count - 1
@@ -892,6 +896,10 @@ Public Class frmSatici_Fixed
 
             Next
         End With
+        Finally
+            cmm.Dispose()
+            cnn.Close()
+        End Try
 
     End Function
 
