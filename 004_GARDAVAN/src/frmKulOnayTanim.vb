@@ -784,8 +784,8 @@ Public Class frmKulOnayTanim
                     ' limit of 10,000 at level 2 replaces 5,000 at level 3 and 20,000 at level 1.
                     ' It keeps 5,000 at level 1 and 20,000 at level 3.
                     strSQL += " AND ((OnayLimit = 0) OR"
-                    strSQL += " (OnayLimit <= " & n2d(txtOnayLimit.Text) & " AND OnaySeviyeRef >= " & cbOnaySeviye.SelectedValue & ") OR "
-                    strSQL += " (OnayLimit >= " & n2d(txtOnayLimit.Text) & " AND OnaySeviyeRef <= " & cbOnaySeviye.SelectedValue & "))"
+                    strSQL += " (OnayLimit <= " & n2d(txtOnayLimit.Text).ToString(Globalization.CultureInfo.InvariantCulture) & " AND OnaySeviyeRef >= " & cbOnaySeviye.SelectedValue & ") OR "
+                    strSQL += " (OnayLimit >= " & n2d(txtOnayLimit.Text).ToString(Globalization.CultureInfo.InvariantCulture) & " AND OnaySeviyeRef <= " & cbOnaySeviye.SelectedValue & "))"
 
                 End If
 

@@ -339,7 +339,7 @@ Public Class frmOnayKural
         stng = "(FirmaRef = " & cbFirma.SelectedValue & " OR FirmaRef = 0) AND "
         stng = stng & "OnayAlanRef = " & pOAref & " AND "
         stng = stng & "OnayIslemRef = " & pOIref & " AND "
-        stng = stng & "OnayLimit = " & pOLref
+        stng = stng & "OnayLimit = " & pOLref.ToString(Globalization.CultureInfo.InvariantCulture)
 
         dv.Table = dsOK.Tables("OnayKuralSorguFull")
         dv.RowFilter = stng
@@ -520,8 +520,8 @@ Public Class frmOnayKural
                 ' rule of that operation is replaced.
                 If dbOnayLimit > 0 Then
                     stng = stng & " AND ((OnayLimit = 0) OR"
-                    stng = stng & " (OnayLimit <= " & dbOnayLimit & " AND OnaySeviyeRef >= " & cbOnaySeviye.SelectedValue & ") OR"
-                    stng = stng & " (OnayLimit >= " & dbOnayLimit & " AND OnaySeviyeRef <= " & cbOnaySeviye.SelectedValue & "))"
+                    stng = stng & " (OnayLimit <= " & dbOnayLimit.ToString(Globalization.CultureInfo.InvariantCulture) & " AND OnaySeviyeRef >= " & cbOnaySeviye.SelectedValue & ") OR"
+                    stng = stng & " (OnayLimit >= " & dbOnayLimit.ToString(Globalization.CultureInfo.InvariantCulture) & " AND OnaySeviyeRef <= " & cbOnaySeviye.SelectedValue & "))"
                 End If
 
                 dvOK.Table = dsOK.Tables("OnayKuralSorguFull")
