@@ -363,6 +363,7 @@ Public Class frmBankaSubeDuzelt
                                   "Hata oluştu" & vbCr & _
                                   ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.DB)
+            If conn IsNot Nothing Then conn.Close()
         End Try
     End Sub
 

@@ -472,6 +472,9 @@ Kapat:
                 "Hata fonksiyonu : talimatDetayCari()" & Chr(13) & _
                 "Hata oluştu" & Chr(13) & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Error)
+            If rd IsNot Nothing Then rd.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
 
     End Sub

@@ -30,12 +30,14 @@ Partial Public Class frmGonder
             talimatAdres = Globals.parametreVer(AFirmaRef, "DT_DOSYA_DOC")
             If Not folderVarmi(talimatAdres) Then
                 MessageBox.Show("Talimat Adresi hatalı" & Chr(13) & "Lütfen Sistem Tanımları ekranından kontrol ediniz", "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                cnn.Close()
                 Exit Sub
             End If
 
             gidenAdres = Globals.parametreVer(AFirmaRef, "DT_DOSYA_GIDEN")
             If Not Utility.folderVarmi(gidenAdres) Then
                 MessageBox.Show("Giden dosya Adresi hatalı" & Chr(13) & "Lütfen Sistem Tanımları ekranından kontrol ediniz", "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                cnn.Close()
                 Exit Sub
             End If
 
@@ -78,6 +80,7 @@ Partial Public Class frmGonder
                                 "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 System.Threading.Thread.CurrentThread.CurrentCulture = cultuser
                 dbReader.Close()
+                cnn.Close()
                 Exit Sub
             End If
 

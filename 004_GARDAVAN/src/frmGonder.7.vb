@@ -48,6 +48,7 @@ Partial Public Class frmGonder
                MessageBoxButtons.OK,
                MessageBoxIcon.Error
                )
+                cnn.Close()
                 Exit Sub
             End If
 
@@ -61,6 +62,7 @@ Partial Public Class frmGonder
                MessageBoxButtons.OK,
                MessageBoxIcon.Error
                )
+                cnn.Close()
                 Exit Sub
             End If
 
@@ -117,6 +119,7 @@ Partial Public Class frmGonder
                 MessageBoxIcon.Error)
                 Thread.CurrentThread.CurrentCulture = oldCi
                 dr.Close()
+                cnn.Close()
                 Exit Sub
             End If
             ' The copy is opened, never the template, so ExcelTalimatTemp2.xls stays unchanged
