@@ -297,6 +297,8 @@ Public Class frmsFtp
             Catch ex1
                 MessageBox.Show(pHataYeri & ex1.Message.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 LogManager.Log(Me.Name, ex1.ToString, LogManager.LogType.Error)
+                objFtp.Dispose()
+                objFtp = Nothing
                 Exit Sub
             Catch ex2
                 MessageBox.Show(pHataYeri & ex2.Message.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
