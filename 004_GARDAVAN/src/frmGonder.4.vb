@@ -445,13 +445,13 @@ Partial Public Class frmGonder
                 ' the order of adding.
                 sira = lbTalimatSon.Items.Count + 1
             End If
-            lbTalimatSon.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lbTalimat, lbTalimat.SelectedIndex), Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimat, lbTalimat.SelectedIndex)))
 
             Dim sqlStr As String = "UPDATE TalimatImza SET SiraNo = " & sira & _
             " WHERE TlmImzaRef = " & Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimat, lbTalimat.SelectedIndex)
 
             Using cmd As New OleDb.OleDbCommand(sqlStr, cnn)
             cmd.ExecuteNonQuery()
+            lbTalimatSon.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lbTalimat, lbTalimat.SelectedIndex), Microsoft.VisualBasic.Compatibility.VB6.GetItemData(lbTalimat, lbTalimat.SelectedIndex)))
 
             ' Removal comes after the UPDATE because the UPDATE reads ItemData through
             ' SelectedIndex, which changes once the item is gone.
