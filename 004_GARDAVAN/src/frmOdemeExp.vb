@@ -402,8 +402,8 @@ Public Class frmOdemeExp
                                 swF.WriteLine("<TRANSACTION>" & vbLf)
                                 swF.WriteLine("<TYPE>1</TYPE>" & vbLf)
                                 swF.WriteLine("<BANKACC_CODE>" & fnc_Leftim(kasaRef, 17) & "</BANKACC_CODE>" & vbLf)
-                                swF.WriteLine("<ARP_CODE>" & fnc_Leftim(dv1(indis2)("SaticiCode").ToString, 17) & "</ARP_CODE>" & vbLf)
-                                swF.WriteLine("<GL_CODE1>" & fnc_Leftim(dv1(indis2)("Referans").ToString, 25) & "</GL_CODE1>" & vbLf)
+                                swF.WriteLine("<ARP_CODE>" & System.Security.SecurityElement.Escape(fnc_Leftim(dv1(indis2)("SaticiCode").ToString, 17)) & "</ARP_CODE>" & vbLf)
+                                swF.WriteLine("<GL_CODE1>" & System.Security.SecurityElement.Escape(fnc_Leftim(dv1(indis2)("Referans").ToString, 25)) & "</GL_CODE1>" & vbLf)
                                 swF.WriteLine("<GL_CODE2>" & fnc_Leftim(ptsRef, 25) & "</GL_CODE2>" & vbLf)
                                 swF.WriteLine("<DESCRIPTION>" & System.Security.SecurityElement.Escape(fnc_Leftim(dv1(indis2)("SatirAciklama").ToString, 51)) & "</DESCRIPTION>" & vbLf)
                                 ' ToString follows the current culture, so under a comma-decimal
