@@ -308,6 +308,7 @@ Partial Public Class frmOdemeGiris
         ' This form is published on cls_Forms.fOdmGiris before the modal window opens.
         cls_Forms.fOdmGiris = Me
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     ''' <summary>
