@@ -79,6 +79,10 @@ Public Class SablonTests
         Assert.Equal("YENİ FİRMA||99", Deger("SELECT Unvan || '|' || VergiDairesi || '|' || OdemeTipi FROM Satici WHERE SaticiCode = 'Y1'"))
         Assert.Equal(0L, Deger("SELECT COUNT(*) FROM Satici WHERE SaticiCode = 'Y2'"))
         Assert.Equal(2L, Deger("SELECT COUNT(*) FROM OdemeDetay"))
+        ' Saving again stores no row twice; three decimals are read as such.
+        Tikla(f, "btnKaydet_Click")
+        Assert.Equal("1|2", Deger("SELECT (SELECT COUNT(*) FROM Odeme) || '|' || (SELECT COUNT(*) FROM OdemeDetay)"))
+        Assert.Equal((1250.5).ToString("#0.00"), Utility.tutarFormatla("1250.500"))
         f.Close()
 
         ' A fixed template with no Unvan column: an unknown supplier's row is marked faulty, the rest imported.
@@ -96,6 +100,8 @@ Public Class SablonTests
         Assert.DoesNotContain(Mesajlar, Function(m) m.Contains("Hata Yeri"))
         Assert.Equal("1|700.25", Deger("SELECT SaticiRef || '|' || Tutar FROM OdemeDetay WHERE OdemeRef = 2"))
         Assert.Equal(0L, Deger("SELECT COUNT(*) FROM Satici WHERE SaticiCode = 'Z9'"))
+        Tikla(x, "btnKaydet_Click")
+        Assert.Equal("2|3", Deger("SELECT (SELECT COUNT(*) FROM Odeme) || '|' || (SELECT COUNT(*) FROM OdemeDetay)"))
         x.Close()
         d.Close()
     End Sub

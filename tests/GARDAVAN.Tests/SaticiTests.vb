@@ -39,6 +39,7 @@ Public Class SaticiTests
         Dim f = GirisAc(0)
         f.txtSaticiCode.Text = "ACME"
         f.txtUnvan.Text = "ACME TİCARET"
+        f.txtVergiNo.Text = "0150015264"
         f.rbIbanNo.Checked = True
         f.txtIbanNo.Text = IbanZiraat
         Tikla(f, "btnEkle_Click")
@@ -58,7 +59,7 @@ Public Class SaticiTests
         Tikla(f, "btnKaydet_Click")
 
         Dim stcRef = CLng(Deger("SELECT SaticiRef FROM Satici WHERE SaticiCode = 'ACME'"))
-        Assert.Equal("ACME TİCARET", Deger("SELECT Unvan FROM Satici WHERE SaticiRef = " & stcRef))
+        Assert.Equal("ACME TİCARET|0150015264", Deger("SELECT Unvan || '|' || VergiNo FROM Satici WHERE SaticiRef = " & stcRef))
         Assert.Equal("10|0|" & IbanZiraat, Deger("SELECT BankaKod || '|' || SubeKod || '|' || Hesap FROM SaticiHesap WHERE HesapTip = 1 AND SaticiRef = " & stcRef))
         Assert.Equal("46|101|1234567;46|102|7654321", Deger("SELECT group_concat(BankaKod || '|' || SubeKod || '|' || Hesap, ';') FROM SaticiHesap WHERE HesapTip = 0 AND SaticiRef = " & stcRef))
         Assert.Equal(3L, Deger("SELECT COUNT(*) FROM SaticiHesap_Log WHERE LogIslemRef = 1"))
