@@ -1,4 +1,4 @@
-' J9 bank result import (frmOdemeAkibet) and J10 payment export (frmOdemeExp).
+' Bank result import (frmOdemeAkibet) and payment export (frmOdemeExp).
 Public Class AkibetTests
     Private Klasor As String
 

@@ -1,4 +1,4 @@
-' J33: banks and branches (frmBankaSube) and J34: bank/branch corrections (frmBankaSubeDuzelt).
+' Banks and branches (frmBankaSube) and bank/branch corrections (frmBankaSubeDuzelt).
 Public Class BankaTests
 
     Private Shared Function Banka(ByVal kod As Integer) As Object

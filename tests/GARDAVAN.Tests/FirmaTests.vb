@@ -1,4 +1,4 @@
-' J25: firms (frmFirmalar list, frmFirmaGiris entry), with their FirmaParametre rows, rights and approval levels.
+' Firms (frmFirmalar list, frmFirmaGiris entry), with their FirmaParametre rows, rights and approval levels.
 Public Class FirmaTests
 
     ' The entry form the list opened (firmaGirisCagir shows it non-modally).

@@ -1,4 +1,4 @@
-' J1/J2: the start's session and frmLogin's checks.
+' The start's session and frmLogin's checks.
 Public Class GirisTests
 
     <Fact>

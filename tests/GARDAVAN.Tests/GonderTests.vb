@@ -1,7 +1,7 @@
 Imports NPOI.HSSF.UserModel
 Imports NPOI.SS.UserModel
 
-' J11/J14: frmGonder, opened from payment entry's "Gönder" with a payment of two lines.
+' frmGonder, opened from payment entry's "Gönder" with a payment of two lines.
 Public Class GonderTests
     Private giden, doc As String
 

@@ -1,4 +1,4 @@
-' J26: users (frmKullanicilar list, frmKullaniciGiris entry opened by it as a dialog).
+' Users (frmKullanicilar list, frmKullaniciGiris entry opened by it as a dialog).
 Public Class KullaniciTests
     Private WithEvents Zaman As Timer
     Private Islem As Action(Of frmKullaniciGiris)

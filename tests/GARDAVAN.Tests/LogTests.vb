@@ -1,4 +1,4 @@
-' J32: the operation logs (cls_Log.logYukle writes them, frmLogs searches them, its report's saved
+' The operation logs (cls_Log.logYukle writes them, frmLogs searches them, its report's saved
 ' query is rewritten through DAO).
 Public Class LogTests
 

@@ -1,7 +1,7 @@
 Imports System.Collections.ObjectModel
 Imports Microsoft.VisualBasic.ApplicationServices
 
-' J1 start, J3 switch firm/user, J4 password change, J5 main menu: links, rights, frames, exit.
+' Start, switch firm/user, password change, main menu: links, rights, frames, exit.
 Public Class MenuTests
 
     ' Each link of frmAnaMenu and the screen it opens.

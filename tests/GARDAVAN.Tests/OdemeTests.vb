@@ -1,4 +1,4 @@
-' J6/J7/J8/J18: payment list, payment entry, payment line query, supplier search from the payment screens.
+' Payment list, payment entry, payment line query, supplier search from the payment screens.
 Public Class OdemeTests
     Implements IDisposable
 

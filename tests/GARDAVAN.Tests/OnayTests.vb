@@ -1,4 +1,4 @@
-' J28-J31 and the approval flow of OnayYetki: rules (frmOnayKural), approval rights (frmKulOnayTanim),
+' The approval flow of OnayYetki: rules (frmOnayKural), approval rights (frmKulOnayTanim),
 ' approving and rejecting (frmOnayHrk), history (frmOnayHrkTarihce).
 Public Class OnayTests
 
@@ -96,7 +96,7 @@ Public Class OnayTests
         Assert.Equal(2L, Deger("SELECT Onay FROM Odeme WHERE OdemeRef = 2"))
         Assert.Equal(0L, Deger("SELECT COUNT(*) FROM OnayHareket WHERE Tip = 0 AND Kapali = 0"))
 
-        ' J31: the history of the payment area, and the report's saved query rewritten
+        ' The history of the payment area, and the report's saved query rewritten
         Globals.AKulRef = 2
         Dim t As frmOnayHrkTarihce = Ac(Of frmOnayHrkTarihce)()
         t.cbOnayAlanRef.SelectedValue = 2

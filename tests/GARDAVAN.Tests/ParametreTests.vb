@@ -1,4 +1,4 @@
-' J35: parameters (frmParametre): firm and transfer parameters, folders, signatories, database path.
+' Parameters (frmParametre): firm and transfer parameters, folders, signatories, database path.
 Public Class ParametreTests
 
     Private Shared Function FirmaPrm(ByVal firma As Integer, ByVal ad As String) As Object

@@ -1,4 +1,4 @@
-' J21-J24: import templates made in frmSablon and read by the import screens, and export templates.
+' Import templates made in frmSablon and read by the import screens, and export templates.
 Public Class SablonTests
     Const IbanZiraat As String = "TR850001000000000012345678"
     Const IbanWelveto As String = "TR420004600101001001234567"

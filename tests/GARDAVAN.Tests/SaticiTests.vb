@@ -1,6 +1,6 @@
 Imports NPOI.HSSF.UserModel
 
-' J16-J20: supplier entry, list, groups and account-to-IBAN, run through their forms' handlers.
+' Supplier entry, list, groups and account-to-IBAN, run through their forms' handlers.
 Public Class SaticiTests
     Const IbanZiraat As String = "TR850001000000000012345678"
 

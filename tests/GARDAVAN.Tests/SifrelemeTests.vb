@@ -57,7 +57,7 @@ Public Class SifrelemeTests
         Assert.Equal({"X0000001 DEMO", "T0000001"}, File.ReadAllLines(geri))
     End Sub
 
-    ' J15: the host fills the control and presses Send; the message lands in the outbox and an
+    ' The host fills the control and presses Send; the message lands in the outbox and an
     ' Odeme_Log row (LogIslemRef 6) is written for the payment, on the first and on a later send.
     <Fact>
     Public Sub MailControlSendsToTheOutboxAndLogsThePayment()

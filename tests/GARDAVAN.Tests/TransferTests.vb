@@ -1,6 +1,6 @@
 Imports System.Net.Sockets
 
-' J12 FTP (ftp class) and J13 SFTP (frmsFtp, opened from frmOdemeAkibet's button) against the
+' FTP (ftp class) and SFTP (frmsFtp, opened from frmOdemeAkibet's button) against the
 ' local servers that .ci/servers.sh starts (127.0.0.1:21 and :22, user gardavan/gardavan).
 Public Class TransferTests
 

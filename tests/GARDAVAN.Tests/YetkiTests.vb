@@ -1,4 +1,4 @@
-' J27: user rights granted and removed in frmKulYetkiTanim, read by OnayYetki.yetkiGirisSor / yetkiIslemSor
+' User rights granted and removed in frmKulYetkiTanim, read by OnayYetki.yetkiGirisSor / yetkiIslemSor
 ' and by the main menu's rights check.
 Public Class YetkiTests
 
