@@ -3,7 +3,7 @@
 'onay alanı 1 Satıcı, 2 Ödeme, 3 Ödeme Detay, 4 Satıcı Hesap; onay işlemi 1 ekle/güncelle, 2 sil;
 'şablon yeri 0 Ödeme, 1 Satıcı; şablon tipi 0 ayraçlı, 1 sabit uzunluklu; log işlem tipi Globals.cLOG_ISLEM_TIP_*.
 
-'frmOdemeGiris.3 (frmOdemeGiris.5 ve frmSaticiAra aynı süzgeçte 0, 3 ve 2 yazıyor)
+'frmOdemeGiris.SupplierSearch (frmOdemeGiris.SaveDetails ve frmSaticiAra aynı süzgeçte 0, 3 ve 2 yazıyor)
 Public Enum eOnayDurum As Byte
     OnaylandıBakiyeyeİşlendi = 0
     OnayBekliyor = 1
@@ -11,7 +11,7 @@ Public Enum eOnayDurum As Byte
     BekliyorAmaOnaylandı = 3
 End Enum
 
-'frmSaticiGiris.2/.3. Sınıf sabitleri: txtOnayHsp.Tag (Byte) onayDurum.Onaylandı.ToString ile karşılaştırılıyor,
+'frmSaticiGiris.Accounts/.Save. Sınıf sabitleri: txtOnayHsp.Tag (Byte) onayDurum.Onaylandı.ToString ile karşılaştırılıyor,
 'bu yüzden ToString sayıyı vermeli
 Public NotInheritable Class onayDurum
     Public Const Beklemede As Byte = 1

@@ -1,5 +1,5 @@
 ' Stub: stands in for Excel automation (CreateObject("Excel.Application"), not to be had here),
-' with only the members frmGonder.6, frmGonder.7 and frmSaticilar reach by late binding.
+' with only the members frmGonder.ExcelInstruction, frmGonder.ExcelInstructionTemp2 and frmSaticilar reach by late binding.
 ' NPOI (HSSF) reads and writes the .xls file; nothing is shown: Visible and UserControl are
 ' only kept.
 Imports NPOI.HSSF.UserModel

@@ -1,5 +1,5 @@
 ' Stub: stands in for the VB6 compatibility library (Microsoft.VisualBasic.Compatibility.VB6,
-' not to be had here), with only what frmGonder.3/.4/.5 call: a list box item carrying a text
+' not to be had here), with only what frmGonder.ReportLinks/.SendAndSigners/.SignerOrder call: a list box item carrying a text
 ' and a number (VB6's ItemData), and the two readers of them.
 Imports System.Windows.Forms
 

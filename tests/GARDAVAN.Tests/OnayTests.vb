@@ -44,7 +44,7 @@ Public Class OnayTests
         f.Dispose()
     End Sub
 
-    ' Saving a payment asks for approval as frmOdemeGiris.4's kaydet does.
+    ' Saving a payment asks for approval as frmOdemeGiris.SavePayment's kaydet does.
     Private Function OdemeKaydet(ByVal pRef As Integer, ByVal pTutar As String) As Integer
         Calistir("INSERT INTO Odeme (OdemeRef, OdemeTarih, FirmaRef, DovizRef, KulRef, Aciklama, SistemTarihi, Onay, Silindi, Adet, Tutar)" & _
                  " VALUES (" & pRef & ", '2026-12-15 00:00:00', 1, 1, 1, 'Ödeme " & pRef & "', '2026-12-15 10:00:00', 0, 0, 1, " & pTutar & ")")
@@ -117,7 +117,7 @@ Public Class OnayTests
         Assert.Empty(Mesajlar.Where(Function(m) m.Contains("Hata")))
     End Sub
 
-    ' Suppliers: firm-independent rules and rights (FirmaRef 0, levels from OnaySeviyeSabit), as frmSaticiGiris.3
+    ' Suppliers: firm-independent rules and rights (FirmaRef 0, levels from OnaySeviyeSabit), as frmSaticiGiris.Save
     ' asks; a rule of two levels waits for the first level's approver before the second's.
     <Fact>
     Public Sub SupplierUnderATwoLevelRuleIsApprovedLevelByLevel()
