@@ -1,5 +1,5 @@
 ' Stub: stands in for WMI (System.Management throws NotImplementedException under Mono), with
-' only what 003_CysaRo's SystemInfoClass calls. A query on Win32_OperatingSystem answers from
+' only what CysaRo's SystemInfoClass calls. A query on Win32_OperatingSystem answers from
 ' this machine: Name from /etc/os-release (else Environment.OSVersion) in WMI's
 ' "name|folder|device" form, InstallDate from the creation time of /etc as a WMI (DMTF)
 ' datetime string.

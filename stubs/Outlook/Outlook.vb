@@ -1,5 +1,5 @@
 ' Stub: stands in for the Outlook mail client (outside code, not to be had here), with only
-' what 005_maildll's mail.SendMailWithAttachment calls. Nothing goes out: Send writes the
+' what maildll's mail.SendMailWithAttachment calls. Nothing goes out: Send writes the
 ' message into the outbox folder named by the MAIL_OUTBOX environment variable (default
 ' <temp>/outbox), one folder a message holding mail.txt (To, CC, BCC, Subject, then the body)
 ' and a copy of each attachment.

@@ -1,5 +1,5 @@
 ' Passwords (Globals.kulSifreVer), the encrypted instruction file (cls_TriDes, Sifrele) and the
-' mail control of 005_maildll.
+' mail control of maildll.
 Public Class SifrelemeTests
 
     Private Function GeciciKlasor() As String

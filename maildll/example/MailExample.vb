@@ -1,4 +1,4 @@
-' Example host for 005_maildll's `mail` control: puts it on a form, fills its fields and clicks
+' Example host for maildll's `mail` control: puts it on a form, fills its fields and clicks
 ' its Send button, so one message with an attachment goes through the Outlook stand-in (it lands
 ' in the MAIL_OUTBOX folder) and an Odeme_Log row is written for the payment.
 ' Run: MailExample.exe <database file> <OdemeRef> <attachment> <to>
