@@ -54,7 +54,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         Finally
             cnn.Close()
         End Try
@@ -83,7 +83,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
 
         Finally
             cnn.Close()
@@ -133,7 +133,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Sub
 
@@ -181,7 +181,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
 
             ds.Dispose()
             If da IsNot Nothing Then da.Dispose()
@@ -252,7 +252,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
             '-------------------------------------
         Finally
             cnx.Close()
@@ -327,7 +327,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
             '-------------------------------------
         End Try
     End Sub
@@ -473,7 +473,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
             '-------------------------------------
         End Try
     End Sub
@@ -606,7 +606,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Sub
 
@@ -657,7 +657,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Sub
 
@@ -701,7 +701,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Function
 
@@ -748,7 +748,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Function
 
@@ -791,7 +791,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Function
 
@@ -837,7 +837,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Function
 
@@ -885,7 +885,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
 
         End Try
     End Sub
@@ -920,7 +920,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
             '-----------------------------
             Return -1
         End Try
@@ -948,7 +948,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
             '-----------------------------
             Return -1
         End Try
@@ -1017,7 +1017,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Sub
 #End Region
@@ -1047,7 +1047,7 @@ Public Class frmBankaSube
                             ex.ToString, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, ex.ToString, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.LogError) 'LOG
         End Try
     End Sub
 
@@ -1441,7 +1441,7 @@ Public Class frmBankaSube
                             mesaj, "ÖRNEKBANK İLETİ - HATA", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            LogManager.Log(Me.Name, mesaj, CType(0, LogManager.LogType)) 'LOG
+            LogManager.Log(Me.Name, mesaj, LogManager.LogType.LogError) 'LOG
 
         End Try
         Me.Cursor = Cursors.Default

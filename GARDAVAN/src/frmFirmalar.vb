@@ -101,7 +101,7 @@ Public Class frmFirmalar
             kayitGetir()
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : frmFirmalar_Load()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
     End Sub
 
@@ -118,7 +118,7 @@ Public Class frmFirmalar
             firmaGirisCagir(pRef)
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : lvFirmaListe_DoubleClick()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
     End Sub
 
@@ -128,7 +128,7 @@ Public Class frmFirmalar
             firmaGirisCagir(0)
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : btnYeni_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
     End Sub
 
@@ -191,7 +191,7 @@ Public Class frmFirmalar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : btnSil_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
     End Sub
 
@@ -204,7 +204,7 @@ Public Class frmFirmalar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : btnDetay_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
     End Sub
 

@@ -469,7 +469,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : frmOdemeDetaylar_Load()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -487,7 +487,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : btnAra_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -513,7 +513,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : lvOdeme_DoubleClick()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -527,7 +527,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : btnDetay_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -557,7 +557,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : txtSaticiCode_KeyDown()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -577,7 +577,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : txtUnvan_KeyDown()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -590,7 +590,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : btnAraCode_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
 
@@ -604,7 +604,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : btnAraUnvan_Click()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -622,7 +622,7 @@ Public Class frmOdemeDetaylar
 
         Catch ex As Exception
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : txtOdemeRef_KeyDown()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
         End Try
 
     End Sub
@@ -641,7 +641,7 @@ Public Class frmOdemeDetaylar
         Catch ex As Exception
 
             MessageBox.Show("Hata Yeri 2: " & Me.Name & vbCr & "Hata fonksiyonu : lvOdeme_ColumnClick()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "WELVETO İLETİ - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            CysaRo.LogManager.Log(Me.Name, ex.ToString, CType(0, CysaRo.LogManager.LogType))
+            CysaRo.LogManager.Log(Me.Name, ex.ToString, CysaRo.LogManager.LogType.LogError)
 
         End Try
 
