@@ -1483,8 +1483,8 @@ Module Globals
         cnn.Open()
 
         sql = "SELECT COUNT(SaticiCode) FROM Satici WHERE SaticiCode = ? AND"
-        sql = sql & " ((Silindi = 0 AND Onay <> " & 2 & ")"
-        sql = sql & " OR (Silindi = 1 AND (Onay = " & cLOG_ISLEM_TIP_EKLE & " OR Onay = " & 2 & ")))"
+        sql = sql & " ((Silindi = 0 AND Onay <> " & onayDurum.Reddedildi & ")"
+        sql = sql & " OR (Silindi = 1 AND (Onay = " & onayDurum.Beklemede & " OR Onay = " & onayDurum.Reddedildi & ")))"
 
         cmd = New OleDb.OleDbCommand(sql, cnn)
         cmd.Parameters.AddWithValue("?", If(pStcCode, ""))
@@ -1517,8 +1517,8 @@ Module Globals
 
         sql = "SELECT COUNT(SaticiHspRef) FROM SaticiHesap"
         sql = sql & " WHERE SaticiRef = " & pStcRef & " AND BankaKod = " & pBnkRef & " AND SubeKod = " & pSbRef & " AND Hesap = ? AND"
-        sql = sql & " ((Silindi = 0 AND Onay <> " & 2 & ")"
-        sql = sql & " OR (Silindi = 1 AND (Onay = " & cLOG_ISLEM_TIP_EKLE & " OR Onay = " & 2 & ")))"
+        sql = sql & " ((Silindi = 0 AND Onay <> " & onayDurum.Reddedildi & ")"
+        sql = sql & " OR (Silindi = 1 AND (Onay = " & onayDurum.Beklemede & " OR Onay = " & onayDurum.Reddedildi & ")))"
 
         cmd = New OleDb.OleDbCommand(sql, cnn)
         cmd.Parameters.AddWithValue("?", If(pHesap, ""))
@@ -1611,8 +1611,8 @@ Module Globals
         Dim rs As System.Data.OleDb.OleDbDataReader
         sql = "SELECT COUNT(OdemeDetayRef) AS Adet, SUM(Tutar) AS ToplamTutar"
         sql = sql & " FROM OdemeDetay WHERE OdemeRef = " & pOdmRef
-        sql = sql & " AND ((Silindi = 0 AND Onay <> " & 2 & ") OR "
-        sql = sql & " (Silindi = 1 AND Onay = " & 2 & "))"
+        sql = sql & " AND ((Silindi = 0 AND Onay <> " & onayDurum.Reddedildi & ") OR "
+        sql = sql & " (Silindi = 1 AND Onay = " & onayDurum.Reddedildi & "))"
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
@@ -2012,7 +2012,7 @@ Module Globals
             SaticiHesapListe.Clear()
             Dim sql As String
             sql = "SELECT S.SaticiRef,S.BankaKod, S.SubeKod, S.Hesap, D.DovizAd, S.HesapTip,S.SaticiHspRef,D.DovizRef FROM SaticiHesap S, DovizTurleri D Where S.DovizRef=D.DovizRef "
-            sql = sql & " AND ((Silindi = 0 AND Onay <> " & 2 & ")" & " OR (Silindi = 1 AND (Onay = " & cLOG_ISLEM_TIP_EKLE & " OR Onay = " & 2 & ")))"
+            sql = sql & " AND ((Silindi = 0 AND Onay <> " & onayDurum.Reddedildi & ")" & " OR (Silindi = 1 AND (Onay = " & onayDurum.Beklemede & " OR Onay = " & onayDurum.Reddedildi & ")))"
 
             cnnWelveto.ConnectionString = cnnStr
             cnnWelveto.Open()
@@ -2094,7 +2094,7 @@ Module Globals
         Try
             Dim sql As String
             sql = "SELECT SaticiRef, SaticiCode, Unvan FROM Satici WHERE "
-            sql = sql & " ((Silindi = 0 AND Onay <> " & 2 & ")" & " OR (Silindi = 1 AND (Onay = " & cLOG_ISLEM_TIP_EKLE & " OR Onay = " & 2 & ")))"
+            sql = sql & " ((Silindi = 0 AND Onay <> " & onayDurum.Reddedildi & ")" & " OR (Silindi = 1 AND (Onay = " & onayDurum.Beklemede & " OR Onay = " & onayDurum.Reddedildi & ")))"
 
             cnnWelveto.ConnectionString = cnnStr
             cnnWelveto.Open()

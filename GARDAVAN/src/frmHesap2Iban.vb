@@ -45,7 +45,7 @@ Public Class frmHesap2Iban
         strSatici = strSatici & " INNER JOIN Subeler AS SB ON (SH_B.SubeKod = SB.SubeKod) AND (SH_B.BankaKod = SB.BankaKod)"
         ' lvWelveto takes only BankaKod 46 and lvDiger every other BankaKod, so an account appears
         ' in at most one list.
-        strSatici = strSatici & " WHERE SH_B.HesapTip = 0 AND SB.BankaKod = " & 46
+        strSatici = strSatici & " WHERE SH_B.HesapTip = 0 AND SB.BankaKod = " & cBankaKod
         strSatici = strSatici & " ORDER BY S_B.Unvan"
 
         cmdOleDb = New OleDb.OleDbCommand(strSatici, cnnOleDb)
@@ -91,7 +91,7 @@ Public Class frmHesap2Iban
         strSatici = strSatici & " FROM ((SaticiAktif_Bekleyenli AS S_B INNER JOIN SaticiHesapAktif_Bekleyenli AS SH_B ON S_B.SaticiRef = SH_B.SaticiRef)"
         strSatici = strSatici & " INNER JOIN Subeler AS SB ON (SH_B.SubeKod = SB.SubeKod) AND (SH_B.BankaKod = SB.BankaKod))"
         strSatici = strSatici & " INNER JOIN Bankalar AS B ON SB.BankaKod = B.BankaKod"
-        strSatici = strSatici & " WHERE SH_B.HesapTip = 0 AND SB.BankaKod <> " & 46
+        strSatici = strSatici & " WHERE SH_B.HesapTip = 0 AND SB.BankaKod <> " & cBankaKod
         strSatici = strSatici & " ORDER BY S_B.Unvan"
 
         cmdOleDb = New OleDb.OleDbCommand(strSatici, cnnOleDb)

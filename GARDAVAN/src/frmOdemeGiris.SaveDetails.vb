@@ -141,8 +141,8 @@ Partial Public Class frmOdemeGiris
             sorgu &= " WHERE SaticiCode = ? AND"
             ' Only suppliers that are not deleted with Onay 0 or 3, or deleted with Onay 2, can
             ' match.
-            sorgu &= " ((Silindi = 0 AND (Onay = " & 0 & " OR Onay = " & 3 & "))"
-            sorgu &= " OR (Silindi = 1 AND Onay = " & 2 & "))"
+            sorgu &= " ((Silindi = 0 AND (Onay = " & cls_Onay.Onaylanmis & " OR Onay = " & onayDurum.Onaylandı & "))"
+            sorgu &= " OR (Silindi = 1 AND Onay = " & onayDurum.Reddedildi & "))"
         End If
         k = New OleDbCommand(sorgu, f)
         If pCode <> "" Then k.Parameters.AddWithValue("SaticiCode", pCode)
@@ -397,7 +397,7 @@ Devam:
 
         ' Counts this payment's lines with Onay 1.
         m = "SELECT COUNT(*) FROM OdemeDetay" & _
-            " WHERE OdemeRef = " & pOdmRef & " AND Onay = " & 1
+            " WHERE OdemeRef = " & pOdmRef & " AND Onay = " & onayDurum.Beklemede
 
 
         k = New OleDbCommand(m, f)

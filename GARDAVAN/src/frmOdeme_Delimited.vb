@@ -49,8 +49,8 @@ Public Class frmOdeme_Delimited
         cnn.Open()
 
         sSQL = "SELECT * FROM Sablon WHERE"
-        sSQL = sSQL & " SablonYeri = " & 0
-        sSQL += " AND SablonTip = " & 0
+        sSQL = sSQL & " SablonYeri = " & SablonYeri.Odeme
+        sSQL += " AND SablonTip = " & cls_SablonTipi.Delimited
         sSQL += " ORDER BY SablonAdi"
 
         dad = New OleDbDataAdapter(sSQL, cnn)
@@ -364,7 +364,7 @@ Public Class frmOdeme_Delimited
         Dim lp As Integer
         Dim ex As Exception
 
-        sSQL = "SELECT * FROM SablonTemp WHERE SablonYeri = " & 0 & " AND Zorunlu_Sistem = 1" & " ORDER BY SiraNo"
+        sSQL = "SELECT * FROM SablonTemp WHERE SablonYeri = " & SablonYeri.Odeme & " AND Zorunlu_Sistem = 1" & " ORDER BY SiraNo"
 
         cnn.ConnectionString = cnnStr
         cnn.Open()
@@ -768,7 +768,7 @@ Public Class frmOdeme_Delimited
 
 
         sSQL = "SELECT KolonAdi, KolonAciklama, VeriTipi, Genislik FROM SablonTemp"
-        sSQL = sSQL & " WHERE SablonYeri = " & 0
+        sSQL = sSQL & " WHERE SablonYeri = " & SablonYeri.Odeme
         sSQL += " AND Zorunlu_Sistem = 1"
         sSQL += " ORDER BY SiraNo"
 
@@ -951,9 +951,9 @@ Public Class frmOdeme_Delimited
                         ' row was already taken, so overwriting it does not change that decision.
                         kRes = onayKuralBak(0, 1, 1, 0)
                         If kRes > 0 Then
-                            sKolonVal = sKolonVal & ", " & 1
+                            sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmamis
                         Else
-                            sKolonVal = sKolonVal & ", " & 0
+                            sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmis
                         End If
 
                         sKolonVal = sKolonVal & ", 0"
@@ -972,8 +972,8 @@ Public Class frmOdeme_Delimited
                             ' supplier, 4 supplier account, 3 payment detail, 2 payment header.
                             ' Now is put into the SQL text in the current culture format and
                             ' parsed there by CDate.
-                            sSQL2 = sSQL2 & " VALUES (0, " & 1 & ", " & 1 & ", " & lStcRef & ", 0, CDate('" & Now & "'),"
-                            sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & 1 & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
+                            sSQL2 = sSQL2 & " VALUES (0, " & OnayAlanlar.Satici & ", " & OnayIslemTip.Yeni & ", " & lStcRef & ", 0, CDate('" & Now & "'),"
+                            sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & OnayDrmlar.OnayBekliyor & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
                             cmd.CommandText = sSQL2
                             cmd.ExecuteNonQuery()
                         End If
@@ -981,7 +981,7 @@ Public Class frmOdeme_Delimited
                         sNotVal = "INSERT INTO Satici_Log ( SaticiRef, SaticiCode, Unvan, TCKimlikNo, VergiNo, VergiDairesi, OdemeTipi, Tel, Fax, EmailAdres,"
                         sNotVal = sNotVal & " WebAdres, Sehir, Adres, Aciklama, SaticiGrupRef, Referans, SistemTarihi, KulRef, Onay, Silindi,"
                         sNotVal = sNotVal & " LogIslemRef, LogTarih, LogKulRef )"
-                        sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & 10 & ", CDate('" & Now & "'), " & AKulRef & ")"
+                        sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & cls_LogIslem._Yeni & ", CDate('" & Now & "'), " & AKulRef & ")"
 
                         cmd.CommandText = sNotVal
                         cmd.ExecuteNonQuery()
@@ -1021,9 +1021,9 @@ Public Class frmOdeme_Delimited
 
                         kRes = onayKuralBak(0, 4, 1, 0)
                         If kRes > 0 Then
-                            sKolonVal = sKolonVal & ", " & 1
+                            sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmamis
                         Else
-                            sKolonVal = sKolonVal & ", " & 0
+                            sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmis
                         End If
 
 
@@ -1044,15 +1044,15 @@ Public Class frmOdeme_Delimited
                         If kRes > 0 Then
                             sSQL2 = "INSERT INTO OnayHareket"
                             sSQL2 = sSQL2 & " (FirmaRef, OnayAlanRef, OnayIslemRef, KayitRef, Tip, Tarih, Kapali, OnayLimit, OnaySvyIst, OnaySvySon, Onay, SistemTarihi, KulRef)"
-                            sSQL2 = sSQL2 & " VALUES (0, " & 4 & ", " & 1 & ", " & lStcHspRef & ", 0, CDate('" & Now & "'),"
-                            sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & 1 & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
+                            sSQL2 = sSQL2 & " VALUES (0, " & OnayAlanlar.SaticiHesap & ", " & OnayIslemTip.Yeni & ", " & lStcHspRef & ", 0, CDate('" & Now & "'),"
+                            sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & OnayDrmlar.OnayBekliyor & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
                             cmd.CommandText = sSQL2
                             cmd.ExecuteNonQuery()
                         End If
 
                         sNotVal = "INSERT INTO SaticiHesap_Log ( SaticiHspRef, SaticiRef, BankaKod, SubeKod, HesapTip, HesapNo,"
                         sNotVal = sNotVal & " IbanNo, Hesap, DovizRef, KulRef, Onay, Silindi, Aciklama, LogIslemRef, LogTarih, LogKulRef )"
-                        sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & 10 & ", CDate('" & Now & "'), " & AKulRef & ")"
+                        sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & cls_LogIslem._Yeni & ", CDate('" & Now & "'), " & AKulRef & ")"
 
                         cmd.CommandText = sNotVal
                         cmd.ExecuteNonQuery()
@@ -1096,9 +1096,9 @@ Public Class frmOdeme_Delimited
 
                     kRes = onayKuralBak(AFirmaRef, 3, 1, .Rows(rw).Item("Tutar"))
                     If kRes > 0 Then
-                        sKolonVal = sKolonVal & ", " & 1
+                        sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmamis
                     Else
-                        sKolonVal = sKolonVal & ", " & 0
+                        sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmis
                     End If
 
                     sKolonVal = sKolonVal & ", 0, '0'"
@@ -1113,15 +1113,15 @@ Public Class frmOdeme_Delimited
                     If kRes > 0 Then
                         sSQL2 = "INSERT INTO OnayHareket"
                         sSQL2 = sSQL2 & " (FirmaRef, OnayAlanRef, OnayIslemRef, KayitRef, Tip, Tarih, Kapali, OnayLimit, OnaySvyIst, OnaySvySon, Onay, SistemTarihi, KulRef)"
-                        sSQL2 = sSQL2 & " VALUES (" & AFirmaRef & ", " & 3 & ", " & 1 & ", " & lOdmDtyRef & ", 0, CDate('" & Now & "'),"
-                        sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & 1 & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
+                        sSQL2 = sSQL2 & " VALUES (" & AFirmaRef & ", " & OnayAlanlar.OdemeDetay & ", " & OnayIslemTip.Yeni & ", " & lOdmDtyRef & ", 0, CDate('" & Now & "'),"
+                        sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & OnayDrmlar.OnayBekliyor & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
                         cmd.CommandText = sSQL2
                         cmd.ExecuteNonQuery()
                     End If
 
                     sNotVal = "INSERT INTO OdemeDetay_Log ( OdemeDetayRef, OdemeRef, SaticiRef, BankaKod, SubeKod, HesapTip, HesapNo, IbanNo,"
                     sNotVal = sNotVal & " Hesap, DovizRef, Tutar, OdemeTipi, RefBilgi, SatirAciklama, Onay, Silindi, Akibet, LogIslemRef, LogTarih, LogKulRef )"
-                    sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & 10 & ", CDate('" & Now & "'), " & AKulRef & ")"
+                    sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & cls_LogIslem._Yeni & ", CDate('" & Now & "'), " & AKulRef & ")"
 
                     cmd.CommandText = sNotVal
                     cmd.ExecuteNonQuery()
@@ -1145,9 +1145,9 @@ Public Class frmOdeme_Delimited
             sKolonVal = sKolonVal & ", '" & Now.ToString & "'"
             kRes = onayKuralBak(AFirmaRef, 2, 1, dTotalBody)
             If kRes > 0 Then
-                sKolonVal = sKolonVal & ", " & 1
+                sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmamis
             Else
-                sKolonVal = sKolonVal & ", " & 0
+                sKolonVal = sKolonVal & ", " & cls_Onay.Onaylanmis
             End If
 
             ' dTotalBody is turned into text, a comma becomes a dot and Val reads it back, so
@@ -1163,15 +1163,15 @@ Public Class frmOdeme_Delimited
             If kRes > 0 Then
                 sSQL2 = "INSERT INTO OnayHareket"
                 sSQL2 = sSQL2 & " (FirmaRef, OnayAlanRef, OnayIslemRef, KayitRef, Tip, Tarih, Kapali, OnayLimit, OnaySvyIst, OnaySvySon, Onay, SistemTarihi, KulRef)"
-                sSQL2 = sSQL2 & " VALUES (" & AFirmaRef & ", " & 2 & ", " & 1 & ", " & lOdemeRef & ", 0, CDate('" & Now & "'),"
-                sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & 1 & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
+                sSQL2 = sSQL2 & " VALUES (" & AFirmaRef & ", " & OnayAlanlar.Odeme & ", " & OnayIslemTip.Yeni & ", " & lOdemeRef & ", 0, CDate('" & Now & "'),"
+                sSQL2 = sSQL2 & " False, 0, " & kRes & ", 0, " & OnayDrmlar.OnayBekliyor & ", CDate('" & Now & "'), " & AKulRef.ToString & ")"
                 cmd.CommandText = sSQL2
                 cmd.ExecuteNonQuery()
             End If
 
             sNotVal = "INSERT INTO Odeme_Log ( OdemeRef, OdemeTarih, FirmaRef, SubeKod, DovizRef, HesapTip, Hesap, KulRef,"
             sNotVal = sNotVal & " DosyaAd, Aciklama, SistemTarihi, Onay, Silindi, Adet, Tutar, LogIslemRef, LogTarih, LogKulRef )"
-            sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & 10 & ", CDate('" & Now & "'), " & AKulRef & ")"
+            sNotVal = sNotVal & " VALUES (" & sKolonVal & "," & cls_LogIslem._Yeni & ", CDate('" & Now & "'), " & AKulRef & ")"
 
             cmd.CommandText = sNotVal
             cmd.ExecuteNonQuery()

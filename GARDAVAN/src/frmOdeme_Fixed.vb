@@ -229,7 +229,7 @@ Public Class frmOdeme_Fixed
         Dim ds As New DataSet
         Dim str As String
 
-        str = "SELECT * FROM SablonTemp WHERE SablonYeri = " & 0
+        str = "SELECT * FROM SablonTemp WHERE SablonYeri = " & SablonYeri.Odeme
         str = str & " AND Zorunlu_Sistem = 1"
         str = str & " ORDER BY SiraNo"
 
@@ -663,9 +663,9 @@ PasGec1:
                     strAP = strAP & ", '" & Now.ToString & "', " & AKulRef
                     itil = OnayYetki.onayKuralBak(AFirmaRef, OnayTipi.SaticiKayit, 1, 0.0)
                     If itil > 0 Then
-                        strAP = strAP & ", " & 1
+                        strAP = strAP & ", " & cls_Onay.Onaylanmamis
                     Else
-                        strAP = strAP & ", " & 0
+                        strAP = strAP & ", " & cls_Onay.Onaylanmis
                     End If
                     strAP = strAP & ", 0"
 
@@ -687,7 +687,7 @@ PasGec1:
                     strLog = strLog & " WebAdres, Sehir, Adres, Aciklama, SaticiGrupRef, Referans, SistemTarihi, KulRef, Onay, Silindi,"
                     strLog = strLog & " LogIslemRef, LogTarih, LogKulRef )"
 
-                    strLog = strLog & " VALUES (" & strAP & "," & 10 & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
+                    strLog = strLog & " VALUES (" & strAP & "," & cls_LogIslem._Yeni & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
                     cmd.CommandText = strLog
                     cmd.ExecuteNonQuery()
                     .Rows(j)("SaticiRef") = SatRef
@@ -715,9 +715,9 @@ PasGec1:
 
                     itil = OnayYetki.onayKuralBak(0, OnayTipi.SaticiHesapKayit, 1, 0.0)
                     If itil > 0 Then
-                        strAP = strAP & ", " & 1
+                        strAP = strAP & ", " & cls_Onay.Onaylanmamis
                     Else
-                        strAP = strAP & ", " & 0
+                        strAP = strAP & ", " & cls_Onay.Onaylanmis
                     End If
                     strAP = strAP & ", 0, ''"
 
@@ -743,7 +743,7 @@ PasGec1:
                     strLog = "INSERT INTO SaticiHesap_Log ( SaticiHspRef, SaticiRef, BankaKod, SubeKod, HesapTip, HesapNo,"
                     strLog = strLog & " IbanNo, Hesap, DovizRef, KulRef, Onay, Silindi, Aciklama, LogIslemRef, LogTarih, LogKulRef )"
 
-                    strLog = strLog & " VALUES (" & strAP & "," & 10 & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
+                    strLog = strLog & " VALUES (" & strAP & "," & cls_LogIslem._Yeni & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
                     cmd.CommandText = strLog
                     cmd.ExecuteNonQuery()
                     .Rows(j)("HesapRef") = SatHspRef
@@ -780,9 +780,9 @@ PasGec1:
 
                 itil = OnayYetki.onayKuralBak(AFirmaRef, OnayTipi.OdemeDetayKayit, 1, .Rows(j)("Tutar"))
                 If itil > 0 Then
-                    strAP = strAP & ", " & 1
+                    strAP = strAP & ", " & cls_Onay.Onaylanmamis
                 Else
-                    strAP = strAP & ", " & 0
+                    strAP = strAP & ", " & cls_Onay.Onaylanmis
                 End If
                 strAP = strAP & ", 0, '0'"
 
@@ -802,7 +802,7 @@ PasGec1:
 
                 strLog = "INSERT INTO OdemeDetay_Log ( OdemeDetayRef, OdemeRef, SaticiRef, BankaKod, SubeKod, HesapTip, HesapNo, IbanNo,"
                 strLog = strLog & " Hesap, DovizRef, Tutar, OdemeTipi, RefBilgi, SatirAciklama, Onay, Silindi, Akibet, LogIslemRef, LogTarih, LogKulRef )"
-                strLog = strLog & " VALUES (" & strAP & "," & 10 & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
+                strLog = strLog & " VALUES (" & strAP & "," & cls_LogIslem._Yeni & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
                 cmd.CommandText = strLog
                 cmd.ExecuteNonQuery()
 
@@ -820,9 +820,9 @@ ONCE_AKTAR:
             strAP = strAP & ", '" & Now.ToString & "'"
             itil = OnayYetki.onayKuralBak(AFirmaRef, OnayTipi.OdemeEftKayit, 1, oTut)
             If itil > 0 Then
-                strAP = strAP & ", " & 1
+                strAP = strAP & ", " & cls_Onay.Onaylanmamis
             Else
-                strAP = strAP & ", " & 0
+                strAP = strAP & ", " & cls_Onay.Onaylanmis
             End If
             strAP = strAP & ", 0, " & adet & ", '" & Val(Replace(CStr(oTut), ",", ".")) & "'"
 
@@ -842,7 +842,7 @@ ONCE_AKTAR:
 
             strLog = "INSERT INTO Odeme_Log ( OdemeRef, OdemeTarih, FirmaRef, SubeKod, DovizRef, HesapTip, Hesap, KulRef,"
             strLog = strLog & " DosyaAd, Aciklama, SistemTarihi, Onay, Silindi, Adet, Tutar, LogIslemRef, LogTarih, LogKulRef )"
-            strLog = strLog & " VALUES (" & strAP & "," & 10 & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
+            strLog = strLog & " VALUES (" & strAP & "," & cls_LogIslem._Yeni & ", CDate('" & Date.Now & "'), " & AKulRef & ")"
             cmd.CommandText = strLog
             cmd.ExecuteNonQuery()
 

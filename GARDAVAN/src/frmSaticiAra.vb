@@ -179,7 +179,7 @@ Public Class frmSaticiAra
         strSql &= " WHERE (SaticiRef = " & pStcRef & " AND DovizRef = " & ADovizRef & ")"
 
         ' For a non-zero currency, only accounts with BankaKod 46 are offered.
-        If ADovizRef <> 0 Then strSql &= " AND BankaKod = " & 46
+        If ADovizRef <> 0 Then strSql &= " AND BankaKod = " & cBankaKod
 
         strSql &= " AND ((Silindi = 0 AND (Onay = 0 OR Onay = 3))"
         strSql &= " OR (Silindi = 1 AND Onay = 2))"

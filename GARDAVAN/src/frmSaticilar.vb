@@ -198,8 +198,8 @@ Public Class frmSaticilar
         sqlStr = "SELECT SaticiRef, SaticiCode, Unvan, SaticiGrupAd, BankaAd, SubeAd, Hesap," &
                     " DovizAd, SehirAd, SilindiAd2, OnayDurumAd, OnaySvySonHrk, Onay, Silindi " &
                     " FROM SaticiSorgu" &
-                    " WHERE (Silindi = 0 OR (Silindi = 1 AND (Onay = " & 1 &
-                    " OR Onay = " & 2 & ")))"
+                    " WHERE (Silindi = 0 OR (Silindi = 1 AND (Onay = " & onayDurum.Beklemede &
+                    " OR Onay = " & onayDurum.Reddedildi & ")))"
 
         If txtSaticiCode.Text <> "" Then
             sqlStr = sqlStr & " AND SaticiCode LIKE ?"
