@@ -813,8 +813,6 @@ Module Globals
         Next
 
         ds.Dispose()
-        da.Dispose()
-        cnnGardavan.Close()
         cnnGardavan = Nothing
 
         db = New DAO.DBEngine

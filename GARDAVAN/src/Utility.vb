@@ -575,12 +575,7 @@ L0:
     End Function
 
     Public Function formatla(ByVal pGir As String, ByVal pDoldur As Char, ByVal pUzn As Byte, ByVal pSaSol As String) As String
-        Dim i As Byte, doldur As String
-        For i = 1 To pUzn
-            doldur = doldur & pDoldur
-        Next
-
-        Dim str As String = "{0," & pSaSol & pUzn & ":" & doldur & "}"
+        Dim str As String
         If pSaSol = "-" Then str = Left(pGir, pUzn).PadRight(pUzn, pDoldur) Else str = Left(pGir, pUzn).PadLeft(pUzn, pDoldur)
         Return str
     End Function

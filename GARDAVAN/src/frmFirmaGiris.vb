@@ -236,8 +236,6 @@ Public Class frmFirmaGiris
                 chkSilindi.Checked = CBool(rs("Silindi"))
                 txtKulRef.Text = rs("KulRef").ToString
             End If
-
-            cnn.Close()
         Catch ex As Exception
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & "Hata fonksiyonu : kayitGetirFirma()" & vbCr & "Hata oluştu" & vbCr & ex.ToString, "DEMO PORTAL - HATA", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogManager.Log(Me.Name, ex.ToString, LogManager.LogType.Medium)
