@@ -318,8 +318,9 @@ Public Class frmKulOnayTanim
         Cnn.ConnectionString = cnnStr
         Cnn.Open()
 
-        ' The matrix for all users is loaded once at Load and is never reloaded. Varmi changes
-        ' therefore survive user and firm switches until the form closes.
+        ' The matrix is read again with the grants on every user or firm switch, so Varmi drops
+        ' what unsaved adds and removes set.
+        dsKOM.Clear()
         da = New OleDbDataAdapter("SELECT * FROM KulOnayMatrixSorgu", Cnn)
         da.Fill(dsKOM, "KulOnayMatrixSorgu")
 
@@ -503,6 +504,7 @@ Public Class frmKulOnayTanim
             cbOnaySeviyeDoldur(cbFirma.SelectedValue, rbOdeme.Checked)
 
             ' DataSetelerin Yarat
+            dsKOM_Yarat()
             dsKOY_Yarat()
 
             ' tvKulOnayMatrix'si yaratılıyor
@@ -529,6 +531,7 @@ Public Class frmKulOnayTanim
             fLoad = True
 
             ' DataSetelerin Yarat
+            dsKOM_Yarat()
             dsKOY_Yarat()
 
             ' tvKulOnayMatrix'si yaratılıyor
@@ -595,6 +598,7 @@ Public Class frmKulOnayTanim
                 End If
             End If
         Catch ex As Exception
+            nLock = False
             MessageBox.Show("Hata Yeri : " & Me.Name & vbCr & _
                             "Hata fonksiyonu : tvKulOnayMatrix_AfterCheck()" & vbCr & _
                             "Hata oluştu" & vbCr & ex.ToString, _

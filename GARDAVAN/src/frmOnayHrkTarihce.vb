@@ -225,9 +225,6 @@ Public Class frmOnayHrkTarihce
         If cbOnay.SelectedIndex > 0 Then
             strExcelWhere += " AND ((Tip = 1) OR (Tip = 0 AND Onay = " & cbOnay.SelectedValue & "))"
         End If
-        If cbOnay.SelectedIndex > 0 Then
-            strExcelWhere += " AND Onay = " & cbOnay.SelectedValue
-        End If
         strExcelWhere += " AND OnayIstekTarih >= CDate('" & dtOdemeTarih1.Value & "')"
         ' Adding one day makes the end date inclusive. A range of 1 to 5 April becomes
         ' OnayIstekTarih < 6 April 00:00, so requests made during 5 April are kept.

@@ -271,6 +271,8 @@ Public Class frmOnayKural
         cnn.ConnectionString = cnnStr
         cnn.Open()
 
+        ' Read again with the rules on a firm switch, so Varmi drops what unsaved adds set.
+        dsOM.Clear()
         sql = "SELECT * FROM OnayMatrixSorgu"
         da = New OleDbDataAdapter(sql, cnn)
         da.Fill(dsOM, "OnayMatrixSorgu")
@@ -399,6 +401,7 @@ Public Class frmOnayKural
 
             OnaySeviyeHazirla(cbFirma.SelectedValue)
             cbOnaySeviyeDoldur(cbFirma.SelectedValue, rbOdeme.Checked)
+            dsOMYarat()
             dsOKYarat()
             tvOnayMatrixDoldur(cbFirma.SelectedValue, rbOdeme.Checked)
             lvOnayKuralDoldur(cbFirma.SelectedValue)
@@ -451,6 +454,7 @@ Public Class frmOnayKural
 
             End If
         Catch ex As Exception
+            nLock = False
             MessageBox.Show("Hata Yeri: " + Me.Name + vbCr + _
                 "Hata fonksiyonu : tvOnayMatrix_AfterCheck()" + vbCr + _
                 "Hata oluştu" + vbCr + ex.ToString, _

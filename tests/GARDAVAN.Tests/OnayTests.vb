@@ -76,6 +76,24 @@ Public Class OnayTests
         Assert.Equal(1L, Deger("SELECT COUNT(*) FROM OnayKural WHERE FirmaRef = 1 AND OnayAlanRef = 2 AND OnayIslemRef = 1 AND OnayLimit = 5000 AND OnaySeviyeRef = 1"))
         OnayYetkisiVer(2, False, 2, 1)
         Assert.Equal(1L, Deger("SELECT COUNT(*) FROM KullaniciOnay WHERE KulRef = 2 AND FirmaRef = 1 AND OnayAlanRef = 2 AND OnayIslemRef = 1 AND OnaySeviyeRef = 1"))
+        ' An unlimited right or rule added and left unsaved by a switch of user or firm: the operation is back in the tree.
+        Dim k As frmKulOnayTanim = Ac(Of frmKulOnayTanim)()
+        k.cbKulRef.SelectedValue = 3
+        Isaretle(k.tvKulOnayMatrix, 2, 1)
+        k.cbOnaySeviye.SelectedValue = 1
+        Cagir(k, "btnEkle_Click", Nothing, EventArgs.Empty)
+        k.cbKulRef.SelectedValue = 2
+        k.cbKulRef.SelectedValue = 3
+        Isaretle(k.tvKulOnayMatrix, 2, 1)
+        k.Dispose()
+        Dim r As frmOnayKural = Ac(Of frmOnayKural)()
+        Isaretle(r.tvOnayMatrix, 2, 1)
+        r.cbOnaySeviye.SelectedValue = 1
+        Cagir(r, "btnEkle_Click", Nothing, EventArgs.Empty)
+        r.cbFirma.SelectedValue = 2
+        r.cbFirma.SelectedValue = 1
+        Isaretle(r.tvOnayMatrix, 2, 1)
+        r.Dispose()
 
         Assert.Equal(1, OdemeKaydet(1, "7500"))
         Assert.Equal(1, OdemeKaydet(2, "9000"))
@@ -107,7 +125,7 @@ Public Class OnayTests
         t.cbOnay.SelectedValue = 2
         Cagir(t, "btnAra_Click", Nothing, EventArgs.Empty)
         Assert.Equal("2", t.lvOnayTrh.Items(0).Text)
-        Assert.Equal(2, t.lvOnayTrh.Items.Count)
+        Assert.Equal(3, t.lvOnayTrh.Items.Count)   ' the rejected request and every approver's step
         Calistir("UPDATE FirmaParametre SET Deger = '" & Path.GetTempPath() & "' WHERE FirmaRef = 1 AND ParametreRef = 'DT_DOSYA_DOC'")
         Cagir(t, "btnListe_Click", Nothing, EventArgs.Empty)
         Assert.EndsWith("Onay_Liste_Odeme.rpt", t.AxCrystalReport1.ReportFileName)
