@@ -2028,11 +2028,12 @@ Module Globals
                 objInfoSaticiHesaplari.HesapTip = Utility.n2i(rsWelveto("HesapTip").ToString)
                 objInfoSaticiHesaplari.SaticiHspRef = Utility.n2t(rsWelveto("SaticiHspRef").ToString)
                 objInfoSaticiHesaplari.DovizRef = Utility.n2t(rsWelveto("DovizRef").ToString)
-                'SaticiHesapRef unique de,şiyor bizim uniq olan key gerekiyor....
-
+                ' A supplier's first account is keyed by SaticiRef, which saticiHspVerDefault looks up;
+                ' its other accounts take SaticiRef/SaticiHspRef, so saticiHesapRefVer_Imp sees them all.
                 Try
                     SaticiHesapListe.Add(Key:=objInfoSaticiHesaplari.SaticiRef, Value:=objInfoSaticiHesaplari)
                 Catch ex As Exception
+                    SaticiHesapListe.Add(Key:=objInfoSaticiHesaplari.SaticiRef & "/" & objInfoSaticiHesaplari.SaticiHspRef, Value:=objInfoSaticiHesaplari)
                 End Try
             End While
             rsWelveto.Close()

@@ -175,7 +175,9 @@ Public Class frmSatici_Delimited
                 C += 1
             End While
         Catch ex As Exception
-
+            ' A short or unreadable line stops the load; the caller shows the error.
+            sRead.Close()
+            Throw
         End Try
 
         sRead.Close()
@@ -786,6 +788,7 @@ Public Class frmSatici_Delimited
                         cmddb.ExecuteNonQuery()
                     Catch ex As Exception
                         hataStc = True
+                        SaticiRef = 0
                     End Try
 
                     If Not hataStc And as_onay > 0 Then
@@ -808,11 +811,11 @@ Public Class frmSatici_Delimited
                     If Not hataStc Then
                         cmddb.CommandText = sSQL_1_Log
                         cmddb.ExecuteNonQuery()
-                    End If
 
-                    .Rows(k).Item("SaticiRef") = SaticiRef
-                    .Rows(k).Item("SaticiVar") = "<eklendi>"
-                    lvSatici_StcRef_Upd(k, SaticiRef)
+                        .Rows(k).Item("SaticiRef") = SaticiRef
+                        .Rows(k).Item("SaticiVar") = "<eklendi>"
+                        lvSatici_StcRef_Upd(k, SaticiRef)
+                    End If
 
                 End If
 
@@ -873,11 +876,11 @@ Public Class frmSatici_Delimited
                     If Not hataHsp Then
                         cmddb.CommandText = sSQL_1_Log
                         cmddb.ExecuteNonQuery()
-                    End If
 
-                    .Rows(k).Item("HesapRef") = SaticiHspRef
-                    .Rows(k).Item("HesapVar") = "<eklendi>"
-                    lvSatici_StcHspRef_Upd(k, SaticiHspRef)
+                        .Rows(k).Item("HesapRef") = SaticiHspRef
+                        .Rows(k).Item("HesapVar") = "<eklendi>"
+                        lvSatici_StcHspRef_Upd(k, SaticiHspRef)
+                    End If
 
                 End If
 

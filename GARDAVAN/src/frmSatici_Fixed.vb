@@ -792,6 +792,7 @@ Public Class frmSatici_Fixed
                         cmm.ExecuteNonQuery()
                     Catch ex As Exception
                         bVarmi = True
+                        lngStcRef = 0
                     End Try
 
                     If Not bVarmi And nOpr > 0 Then
@@ -813,11 +814,11 @@ Public Class frmSatici_Fixed
                     If Not bVarmi Then
                         cmm.CommandText = metinLog
                         cmm.ExecuteNonQuery()
-                    End If
 
-                    .Rows(i).Item("SaticiRef") = lngStcRef
-                    .Rows(i).Item("SaticiVar") = "<eklendi>"
-                    lvSatici_StcRef_Upd(i, lngStcRef)
+                        .Rows(i).Item("SaticiRef") = lngStcRef
+                        .Rows(i).Item("SaticiVar") = "<eklendi>"
+                        lvSatici_StcRef_Upd(i, lngStcRef)
+                    End If
 
                 End If
 
@@ -887,11 +888,11 @@ Public Class frmSatici_Fixed
                     If Not bHspVarmi Then
                         cmm.CommandText = metinLog
                         cmm.ExecuteNonQuery()
-                    End If
 
-                    .Rows(i).Item("HesapRef") = lngHspRef
-                    .Rows(i).Item("HesapVar") = "<eklendi>"
-                    lvSatici_StcHspRef_Upd(i, lngHspRef)
+                        .Rows(i).Item("HesapRef") = lngHspRef
+                        .Rows(i).Item("HesapVar") = "<eklendi>"
+                        lvSatici_StcHspRef_Upd(i, lngHspRef)
+                    End If
                 End If
 
             Next

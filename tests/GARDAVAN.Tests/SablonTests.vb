@@ -55,8 +55,9 @@ Public Class SablonTests
     Public Sub PaymentFileIsImportedWithTheTemplateSavedInFrmSablon()
         Baslat()
         Calistir("INSERT INTO Satici (SaticiRef, SaticiCode, Unvan, OdemeTipi, KulRef, Onay, Silindi) VALUES (1, 'S1', 'ALFA LTD', '01', 1, 0, 0)")
+        Calistir("INSERT INTO SaticiHesap VALUES (2, 1, 10, 5, 0, '12345', '', '12345', 0, 1, 0, 0, '')")   ' read first: S1's other account
         Calistir("INSERT INTO SaticiHesap VALUES (1, 1, 10, 0, 1, '', '" & IbanZiraat & "', '" & IbanZiraat & "', 0, 1, 0, 0, '')")
-        Calistir("UPDATE Sonnum SET SonNo = 1 WHERE TabloAd IN ('Satici', 'SaticiHesap')")
+        Calistir("UPDATE Sonnum SET SonNo = 2 WHERE TabloAd IN ('Satici', 'SaticiHesap')")
         SablonYap(0, 0, "ODEME AYRACLI", "SaticiCode", "Unvan", "Hesap", "DovizRef", "Tutar", "OdemeTarih")
         Dim dosya = Path.GetTempFileName()
         File.WriteAllLines(dosya, {"S1|ALFA LTD|" & IbanZiraat & "|TL|1250.50|2026-12-16",
@@ -78,6 +79,7 @@ Public Class SablonTests
         Assert.Equal("46|101|300", Deger("SELECT D.BankaKod || '|' || D.SubeKod || '|' || D.Tutar FROM OdemeDetay AS D INNER JOIN Satici AS S ON D.SaticiRef = S.SaticiRef WHERE S.SaticiCode = 'Y1'"))
         Assert.Equal("YENİ FİRMA||99", Deger("SELECT Unvan || '|' || VergiDairesi || '|' || OdemeTipi FROM Satici WHERE SaticiCode = 'Y1'"))
         Assert.Equal(0L, Deger("SELECT COUNT(*) FROM Satici WHERE SaticiCode = 'Y2'"))
+        Assert.Equal(1L, Deger("SELECT COUNT(*) FROM SaticiHesap WHERE Hesap = '" & IbanZiraat & "'"))
         Assert.Equal(2L, Deger("SELECT COUNT(*) FROM OdemeDetay"))
         ' Saving again stores no row twice; three decimals are read as such.
         Tikla(f, "btnKaydet_Click")
@@ -130,6 +132,15 @@ Public Class SablonTests
         Assert.Equal(2L, Deger("SELECT COUNT(*) FROM SaticiHesap"))
         f.Close()
         d.Close()
+
+        ' A delimited file whose second line is short: the load fails with an error, not silently.
+        SablonYap(1, 0, "SATICI AYRACLI", "SaticiCode", "Unvan", "Hesap", "DovizRef")
+        File.WriteAllLines(dosya, {"K3|MU LTD|" & IbanZiraat & "|TL", "K4|NU LTD"})
+        Dim a = Ac(Of frmSatici_Delimited)()
+        a.txtDosya.Text = dosya
+        Tikla(a, "cbSablon_SelectedValueChanged")
+        Assert.Contains(Mesajlar, Function(m) m.Contains("cbSablon_SelectedValueChanged()"))
+        a.Close()
     End Sub
 
     <Fact>
