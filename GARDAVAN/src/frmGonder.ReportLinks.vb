@@ -117,11 +117,11 @@ Partial Public Class frmGonder
             dataCB = New OleDbCommandBuilder(dataAdap)
             dataAdap.InsertCommand = dataCB.GetInsertCommand()
             dataAdap.UpdateCommand = dataCB.GetUpdateCommand()
-            ' An Update failure is caught and not shown, and the method goes on as if it
-            ' succeeded.
+            ' An Update failure goes on to the Catch below, which shows and logs it.
             Try
                 dataAdap.Update(ds.Tables("rpt_OdemeDetay_Cari"))
             Catch ex As Exception
+                Throw
             End Try
 
             cmd.Dispose()
