@@ -118,11 +118,7 @@ Partial Public Class frmGonder
             dataAdap.InsertCommand = dataCB.GetInsertCommand()
             dataAdap.UpdateCommand = dataCB.GetUpdateCommand()
             ' An Update failure goes on to the Catch below, which shows and logs it.
-            Try
-                dataAdap.Update(ds.Tables("rpt_OdemeDetay_Cari"))
-            Catch ex As Exception
-                Throw
-            End Try
+            dataAdap.Update(ds.Tables("rpt_OdemeDetay_Cari"))
 
             cmd.Dispose()
             dataAdap.Dispose()

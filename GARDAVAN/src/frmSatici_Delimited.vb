@@ -174,13 +174,11 @@ Public Class frmSatici_Delimited
                 dsStc.Tables("Satici").Rows.Add(drwTmp)
                 C += 1
             End While
-        Catch ex As Exception
+        Finally
             ' A short or unreadable line stops the load; the caller shows the error.
             sRead.Close()
-            Throw
         End Try
 
-        sRead.Close()
         sRead = Nothing
     End Sub
     Private Sub dsStc_AlanEkle()
